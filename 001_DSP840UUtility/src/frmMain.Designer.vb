@@ -21,13 +21,13 @@ Partial Class frmMain
 		Me.labTransportSetting = New System.Windows.Forms.Label
 		Me.labBaudRate = New System.Windows.Forms.Label
 		Me.labCComport = New System.Windows.Forms.Label
-		Me.Main_GIGA_TabPage = New System.Windows.Forms.TabPage
+		Me.Main_BRANOVIK_TabPage = New System.Windows.Forms.TabPage
 		Me.plSwitchGroupBCommand = New System.Windows.Forms.Panel
 		Me.btnSwitchtoGroupB = New System.Windows.Forms.Button
 		Me.plGetSendMsg = New System.Windows.Forms.Panel
 		Me.btnSendMsg = New System.Windows.Forms.Button
 		Me.btnGetMsg = New System.Windows.Forms.Button
-		Me.txtGIGAMsg = New System.Windows.Forms.TextBox
+		Me.txtBRANOVIKMsg = New System.Windows.Forms.TextBox
 		Me.labGetSendMsg = New System.Windows.Forms.Label
 		Me.plPeripheralDevice = New System.Windows.Forms.Panel
 		Me.btnSetPerpheralDevice = New System.Windows.Forms.Button
@@ -139,7 +139,7 @@ Partial Class frmMain
 		Me.Setting_TabPage.SuspendLayout()
 		Me.MiscellGroup.SuspendLayout()
 		Me.RS232SettingGroup.SuspendLayout()
-		Me.Main_GIGA_TabPage.SuspendLayout()
+		Me.Main_BRANOVIK_TabPage.SuspendLayout()
 		Me.plSwitchGroupBCommand.SuspendLayout()
 		Me.plGetSendMsg.SuspendLayout()
 		Me.plPeripheralDevice.SuspendLayout()
@@ -171,7 +171,7 @@ Partial Class frmMain
 		Me.SuspendLayout()
 		'MainFunctionTabPage
 		Me.MainFunctionTabPage.Controls.Add(Me.Setting_TabPage)
-		Me.MainFunctionTabPage.Controls.Add(Me.Main_GIGA_TabPage)
+		Me.MainFunctionTabPage.Controls.Add(Me.Main_BRANOVIK_TabPage)
 		Me.MainFunctionTabPage.Controls.Add(Me.Adv_EPSON_TabPage)
 		Me.MainFunctionTabPage.Controls.Add(Me.Send_by_ASCII_TabPage)
 		Me.MainFunctionTabPage.Font = New System.Drawing.Font("PMingLiU", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(136, Byte))
@@ -277,26 +277,26 @@ Partial Class frmMain
 		Me.labCComport.Size = New System.Drawing.Size(79, 16)
 		Me.labCComport.TabIndex = 0
 		Me.labCComport.Text = "COM Port :"
-		'Main_GIGA_TabPage
-		Me.Main_GIGA_TabPage.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plSwitchGroupBCommand)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plGetSendMsg)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plPeripheralDevice)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plShowSaveMsgRebootMsg)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plDSPDemoMsgLyMe)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plClearDisRang)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plsetcursorposition)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plsaveviewMsg)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plNationCode)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plChangeBaudRateANDParity)
-		Me.Main_GIGA_TabPage.Controls.Add(Me.plFirmwareVersion)
-		Me.Main_GIGA_TabPage.Location = New System.Drawing.Point(4, 34)
-		Me.Main_GIGA_TabPage.Name = "Main_GIGA_TabPage"
-		Me.Main_GIGA_TabPage.Padding = New System.Windows.Forms.Padding(3)
-		Me.Main_GIGA_TabPage.Size = New System.Drawing.Size(673, 597)
-		Me.Main_GIGA_TabPage.TabIndex = 1
-		Me.Main_GIGA_TabPage.Text = "Main(GIGA)"
-		Me.Main_GIGA_TabPage.UseVisualStyleBackColor = True
+		'Main_BRANOVIK_TabPage
+		Me.Main_BRANOVIK_TabPage.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plSwitchGroupBCommand)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plGetSendMsg)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plPeripheralDevice)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plShowSaveMsgRebootMsg)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plDSPDemoMsgLyMe)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plClearDisRang)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plsetcursorposition)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plsaveviewMsg)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plNationCode)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plChangeBaudRateANDParity)
+		Me.Main_BRANOVIK_TabPage.Controls.Add(Me.plFirmwareVersion)
+		Me.Main_BRANOVIK_TabPage.Location = New System.Drawing.Point(4, 34)
+		Me.Main_BRANOVIK_TabPage.Name = "Main_BRANOVIK_TabPage"
+		Me.Main_BRANOVIK_TabPage.Padding = New System.Windows.Forms.Padding(3)
+		Me.Main_BRANOVIK_TabPage.Size = New System.Drawing.Size(673, 597)
+		Me.Main_BRANOVIK_TabPage.TabIndex = 1
+		Me.Main_BRANOVIK_TabPage.Text = "Main(GIGA)"
+		Me.Main_BRANOVIK_TabPage.UseVisualStyleBackColor = True
 		'plSwitchGroupBCommand
 		Me.plSwitchGroupBCommand.BackColor = System.Drawing.Color.Transparent
 		Me.plSwitchGroupBCommand.Controls.Add(Me.btnSwitchtoGroupB)
@@ -315,7 +315,7 @@ Partial Class frmMain
 		Me.plGetSendMsg.BackColor = System.Drawing.Color.Transparent
 		Me.plGetSendMsg.Controls.Add(Me.btnSendMsg)
 		Me.plGetSendMsg.Controls.Add(Me.btnGetMsg)
-		Me.plGetSendMsg.Controls.Add(Me.txtGIGAMsg)
+		Me.plGetSendMsg.Controls.Add(Me.txtBRANOVIKMsg)
 		Me.plGetSendMsg.Controls.Add(Me.labGetSendMsg)
 		Me.plGetSendMsg.Location = New System.Drawing.Point(-1, 454)
 		Me.plGetSendMsg.Name = "plGetSendMsg"
@@ -337,12 +337,12 @@ Partial Class frmMain
 		Me.btnGetMsg.TabIndex = 2
 		Me.btnGetMsg.Text = "Get"
 		Me.btnGetMsg.UseVisualStyleBackColor = False
-		'txtGIGAMsg
-		Me.txtGIGAMsg.Location = New System.Drawing.Point(245, 8)
-		Me.txtGIGAMsg.Multiline = True
-		Me.txtGIGAMsg.Name = "txtGIGAMsg"
-		Me.txtGIGAMsg.Size = New System.Drawing.Size(238, 75)
-		Me.txtGIGAMsg.TabIndex = 1
+		'txtBRANOVIKMsg
+		Me.txtBRANOVIKMsg.Location = New System.Drawing.Point(245, 8)
+		Me.txtBRANOVIKMsg.Multiline = True
+		Me.txtBRANOVIKMsg.Name = "txtBRANOVIKMsg"
+		Me.txtBRANOVIKMsg.Size = New System.Drawing.Size(238, 75)
+		Me.txtBRANOVIKMsg.TabIndex = 1
 		'labGetSendMsg
 		Me.labGetSendMsg.AutoSize = True
 		Me.labGetSendMsg.Location = New System.Drawing.Point(11, 18)
@@ -1221,7 +1221,7 @@ Partial Class frmMain
 		Me.MiscellGroup.ResumeLayout(False)
 		Me.RS232SettingGroup.ResumeLayout(False)
 		Me.RS232SettingGroup.PerformLayout()
-		Me.Main_GIGA_TabPage.ResumeLayout(False)
+		Me.Main_BRANOVIK_TabPage.ResumeLayout(False)
 		Me.plSwitchGroupBCommand.ResumeLayout(False)
 		Me.plGetSendMsg.ResumeLayout(False)
 		Me.plGetSendMsg.PerformLayout()

@@ -6,6 +6,7 @@ Public Class DSPERR
     ''' Negative codes are failures; zero and positive codes are normal outcomes.
     ''' </summary>
     Public Const SUCCESS As Integer = 0
+    Public Const ERR_SUCCESS As Integer = SUCCESS
     Public Const PORT_RECEIVE_COMPLETE As Integer = 1
     Public Const ERR_PORT_NOT_OPEN As Integer = -1
     Public Const ERR_PORT_OPEN_FAILED As Integer = -2
