@@ -865,15 +865,15 @@ Public Class DSPModel
 
         reply = m_SP.TransferCommandAndReply(cmd, sData, 0, 5, 0)
 
-        ' The reply counts only when it starts with 1 (SOH) and its last byte is ETB. The leading
-        ' byte is dropped before the text is shown.
+        ' The reply counts only when it starts with 1 (SOH) and its last byte is ETB. Both are
+        ' dropped before the text is shown.
         If sData(0) = 1 And sData(UBound(sData)) = &H17S And reply = DSPClass.DSPERR.ERR_SUCCESS Then
             'Converts the byte array to a string array
             Dim sStr() As String = Array.ConvertAll(Of Byte, String)(sData, AddressOf ByteToString)
             'Joins the string array into one message
             sMsg = StringAryToString(sStr)
 
-            txtmsg.Text = sMsg.Substring(1, sMsg.Length - 1)
+            txtmsg.Text = sMsg.Substring(1, sMsg.Length - 2)
 
             SetTxtStatus(HandleName, "SUCCESS")
         Else
