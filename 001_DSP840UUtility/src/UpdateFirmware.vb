@@ -98,10 +98,10 @@ Public Class UpdateFirmware
         AddHandler m_frmDownLoadFirmware.btnSend.Click, AddressOf btnSend_Click
         AddHandler m_frmDownLoadFirmware.btnClose.Click, AddressOf btnClose_Click
 
-        ' The port name is read before the combo texts below are reassigned.
+        ' The update runs at 19200, N,8,1, so the Setting tab's baud rate and parity show those.
         m_sp.setPortName(m_frmParent.cobComportSetting.Text)
         m_frmParent.cobBaudRateSetting.Text = "19200"
-        m_frmParent.cobComportSetting.Text = "N,8,1"
+        m_frmParent.cobTransportSetting.Text = "N,8,1"
         m_frmDownLoadFirmware.Show()
     End Sub
     Private Sub frm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
