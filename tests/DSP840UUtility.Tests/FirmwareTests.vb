@@ -1,0 +1,121 @@
+''' <summary>
+''' Firmware Update (J4): the prompt, the password, the firmware window and the XModem transfer to
+''' the display stand-in's loader, and the steps that refuse or fail.
+''' </summary>
+Public Class FirmwareTests
+    Private ReadOnly f As frmMain = MainForm()
+    Private ReadOnly m_Image() As Byte = Enumerable.Range(0, 300).Select(Function(i) CByte(i * 7 Mod 256)).ToArray()
+
+    Public Sub New()
+        Ui(Sub() f.MainFunctionTabPage.SelectedTab = f.Setting_TabPage)
+    End Sub
+
+    Private Function Opened(Of T As Form)() As T
+        Wait(Function() Application.OpenForms.OfType(Of T)().Any(Function(x) x.Visible))
+        Return Application.OpenForms.OfType(Of T)().First(Function(x) x.Visible)
+    End Function
+
+    Private Function OpenPasswordForm() As frmPassword
+        f.BeginInvoke(New MethodInvoker(Sub() f.btnFirmwareUpdate.PerformClick()))
+        Assert.StartsWith("Before updating the firmware", AnswerBox("Yes"))
+        Return Opened(Of frmPassword)()
+    End Function
+
+    Private Function OpenFirmwareForm() As frmFirmwareUpdate
+        Dim password As frmPassword = OpenPasswordForm()
+        password.Invoke(Sub()
+                            password.txtPassword.Text = "branovik"
+                            password.btnInPasswordOK.PerformClick()
+                        End Sub)
+        Return Opened(Of frmFirmwareUpdate)()
+    End Function
+
+    Private Function Send(ByVal window As frmFirmwareUpdate, ByVal file As String) As String
+        window.BeginInvoke(New MethodInvoker(Sub()
+                                                 window.txtFilePath.Text = file
+                                                 window.btnSend.PerformClick()
+                                             End Sub))
+        Return AnswerBox("OK", 60)
+    End Function
+
+    Private Function WriteImage(ByVal name As String) As String
+        Dim file As String = Path.Combine(Path.GetTempPath(), name)
+        IO.File.WriteAllBytes(file, m_Image)
+        Return file
+    End Function
+
+    Private Sub AssertStandInReceivedTheImage()
+        ' 300 bytes go out as three 128-byte blocks, the last padded with 1A.
+        Assert.Equal(m_Image.Concat(Enumerable.Repeat(CByte(&H1A), 84)), IO.File.ReadAllBytes(ImagePath))
+        IO.File.Delete(ImagePath)
+    End Sub
+
+    <Fact>
+    Public Sub J4_UpdateByChecksumAndByCrc()
+        Ui(Sub() f.cobTransportSetting.Text = "E,7,1")
+        Dim window As frmFirmwareUpdate = OpenFirmwareForm()
+        Assert.Equal("N,8,1", Ui(Function() f.cobTransportSetting.Text))
+        Assert.False(Ui(Function() f.Enabled))
+
+        Assert.Equal("DownLoad Firmware Success!!", Send(window, WriteImage("dsp-test.BIN")))
+        Assert.Equal({"XModem - Checksum", "Not Encripted - ZX"}, window.Invoke(Function() New String() {window.cobUpdateFirmwareProtocol.Text, window.cobFirmWareCode.Text}))
+        AssertStandInReceivedTheImage()
+
+        window.Invoke(Sub() window.cobUpdateFirmwareProtocol.Text = "XModem - CRC")
+        window.BeginInvoke(New MethodInvoker(Sub()
+                                                 window.txtFilePath.Text = WriteImage("dsp-test.HEX")
+                                                 window.btnSend.PerformClick()
+                                             End Sub))
+        Assert.Equal("UnKnow file type ! Are you sure update firmware?", AnswerBox("Yes"))
+        Assert.Equal("DownLoad Firmware Success!!", AnswerBox("OK", 60))
+        AssertStandInReceivedTheImage()
+
+        window.Invoke(Sub() window.btnClose.PerformClick())
+        Assert.True(Ui(Function() f.Enabled))
+        ' The next firmware window starts in the folder last used.
+        window = OpenFirmwareForm()
+        Assert.Equal(Path.GetTempPath().TrimEnd("/"c), window.Invoke(Function() window.txtFilePath.Text))
+        window.Invoke(Sub() window.btnClose.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub J4_WrongPasswordIsRefusedAndCancelCloses()
+        Dim password As frmPassword = OpenPasswordForm()
+        password.BeginInvoke(New MethodInvoker(Sub()
+                                                   password.txtPassword.Text = "GIGA"
+                                                   password.btnInPasswordOK.PerformClick()
+                                               End Sub))
+        Assert.Equal("Invalid Password!", AnswerBox("OK"))
+        Assert.True(password.Visible)
+        password.Invoke(Sub() password.btnPassWordCancel.PerformClick())
+        Assert.True(password.IsDisposed)
+        Assert.True(Ui(Function() f.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub J4_MissingFileIsRefused()
+        Dim window As frmFirmwareUpdate = OpenFirmwareForm()
+        Assert.Equal("/tmp/no-such-firmware.BIN not exist!", Send(window, "/tmp/no-such-firmware.BIN"))
+        window.Invoke(Sub() window.btnClose.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub J4_NoAnswerToTheLoadCommandStopsTheUpdate()
+        ' The echoing line answers the load command and 'x' with themselves, never with '>'.
+        Ui(Sub() f.cobComportSetting.Text = EchoPort)
+        Dim window As frmFirmwareUpdate = OpenFirmwareForm()
+        Assert.Equal("FirmWareCode, Unknown Reply!! Load", Send(window, WriteImage("dsp-test.BIN")))
+        window.Invoke(Sub() window.btnClose.PerformClick())
+        Ui(Sub() f.cobComportSetting.Text = DisplayPort)
+    End Sub
+
+    <Fact>
+    Public Sub CalCrcIsXModemCrc16AndCalBccTheSumModulo256()
+        Dim update As UpdateFirmware = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(UpdateFirmware)), UpdateFirmware)
+        Dim check() As Byte = Nothing
+        update.CalCRC(Text.Encoding.ASCII.GetBytes("123456789"), check)
+        Assert.Equal(New Byte() {&H31, &HC3}, check)
+        update.CalBCC(New Byte() {&HF0, &H20, &H5}, check)
+        Assert.Equal(New Byte() {&H15}, check)
+    End Sub
+End Class
