@@ -106,7 +106,7 @@ Public Class FirmwareTests
         Dim window As frmFirmwareUpdate = OpenFirmwareForm()
         Assert.Equal("FirmWareCode, Unknown Reply!! Load", Send(window, WriteImage("dsp-test.BIN")))
         window.Invoke(Sub() window.btnClose.PerformClick())
-        Ui(Sub() f.cobComportSetting.Text = DisplayPort)
+        UseDisplay()
     End Sub
 
     <Fact>

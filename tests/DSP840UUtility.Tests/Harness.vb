@@ -69,15 +69,20 @@ Public Module Harness
         Dim loaded As Reflection.FieldInfo = GetType(frmMain).GetField("bRunFun", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Wait(Function() Application.OpenForms.OfType(Of frmMain)().Any(Function(f) CBool(loaded.GetValue(f))))
         m_Form = Application.OpenForms.OfType(Of frmMain)().First()
-        If first Then
-            Ui(Sub()
-                   m_Form.cobComportSetting.Text = DisplayPort
-                   m_Form.cobBaudRateSetting.Text = "19200"
-                   m_Form.cobTransportSetting.Text = "N,8,1"
-               End Sub)
-        End If
+        If first Then UseDisplay()
         Return m_Form
     End Function
+
+    ''' <summary>
+    ''' Points the Setting tab at the display stand-in: its port, at 19200 and N,8,1.
+    ''' </summary>
+    Public Sub UseDisplay()
+        Ui(Sub()
+               m_Form.cobComportSetting.Text = DisplayPort
+               m_Form.cobBaudRateSetting.Text = "19200"
+               m_Form.cobTransportSetting.Text = "N,8,1"
+           End Sub)
+    End Sub
 
     ''' <summary>
     ''' The model that frmMain_Load made, and the serial port behind an RS232.

@@ -24,10 +24,7 @@ Public Class MainTabTests
         Assert.Equal("04 01 42 31 45 17", Sent(Sub() f.btnSetBaudRateTransport.PerformClick()))
         Assert.Equal({"9600", "E,7,1"}, Ui(Function() New String() {f.cobBaudRateSetting.Text, f.cobTransportSetting.Text}))
         Assert.Equal("Set BaudRate AND Parity SUCCESS", Status())
-        Ui(Sub()
-               f.cobBaudRateSetting.Text = "19200"
-               f.cobTransportSetting.Text = "N,8,1"
-           End Sub)
+        UseDisplay()
     End Sub
 
     <Fact>
@@ -39,7 +36,7 @@ Public Class MainTabTests
         Ui(Sub() f.btnSetBaudRateTransport.PerformClick())
         Assert.Equal("19200", Ui(Function() f.cobBaudRateSetting.Text))
         Assert.Equal("Set BaudRate AND Parity FAILURE", Status())
-        Ui(Sub() f.cobComportSetting.Text = DisplayPort)
+        UseDisplay()
     End Sub
 
     <Fact>

@@ -18,10 +18,7 @@ Public Class SettingTabTests
         Assert.Equal(4800, port.BaudRate)
         Assert.Equal(IO.Ports.Parity.Odd, port.Parity)
         Assert.Equal(7, port.DataBits)
-        Ui(Sub()
-               f.cobBaudRateSetting.Text = "19200"
-               f.cobTransportSetting.Text = "N,8,1"
-           End Sub)
+        UseDisplay()
     End Sub
 
     <Fact>
@@ -36,11 +33,7 @@ Public Class SettingTabTests
         Dim again As frmMain = MainForm()
         Assert.NotSame(f, again)
         Assert.Equal({EchoPort, "2400", "E,7,1"}, Ui(Function() New String() {again.cobComportSetting.Text, again.cobBaudRateSetting.Text, again.cobTransportSetting.Text}))
-        Ui(Sub()
-               again.cobComportSetting.Text = DisplayPort
-               again.cobBaudRateSetting.Text = "19200"
-               again.cobTransportSetting.Text = "N,8,1"
-           End Sub)
+        UseDisplay()
     End Sub
 
     <Fact>
