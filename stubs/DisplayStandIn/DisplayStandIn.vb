@@ -54,8 +54,11 @@ Module DisplayStandIn
 
     Private Function IsComplete(ByVal received As List(Of Byte)) As Boolean
         If m_InLoader Then Return received(0) <> 1 OrElse received.Count >= 133
-        If received(0) <> 4 Then Return True
-        Return received.Count >= 4 AndAlso received(1) = 1 AndAlso received(received.Count - 1) = &H17
+        Return received(0) <> 4 OrElse IsGroupAFrame(received)
+    End Function
+
+    Private Function IsGroupAFrame(ByVal command As IList(Of Byte)) As Boolean
+        Return command.Count >= 4 AndAlso command(0) = 4 AndAlso command(1) = 1 AndAlso command(command.Count - 1) = &H17
     End Function
 
     Private Sub Answer(ByVal data() As Byte)
@@ -67,7 +70,7 @@ Module DisplayStandIn
         Console.Error.WriteLine(BitConverter.ToString(command).Replace("-", " "))
         If m_InLoader Then
             HandleLoader(command)
-        ElseIf command.Length >= 4 AndAlso command(0) = 4 AndAlso command(1) = 1 AndAlso command(command.Length - 1) = &H17 Then
+        ElseIf IsGroupAFrame(command) Then
             Select Case ChrW(command(2))
                 Case "T"c
                     Dim text() As Byte = Encoding.ASCII.GetBytes(m_Message)
