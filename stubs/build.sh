@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Builds the stand-ins into stubs/bin: libuser32.so (user32's work area), libptymodem.so (the
-# pty's modem lines, for LD_PRELOAD) and DisplayStandIn.exe (the display on the serial line).
+# pty's modem lines and line settings, for LD_PRELOAD) and DisplayStandIn.exe (the display on the
+# serial line).
 set -eu
 cd "$(dirname "$0")"
 mkdir -p bin

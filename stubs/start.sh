@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Starts the utility with its stand-ins: the display stand-in behind a pseudo-terminal linked as
 # $DSP_PORT (default /dev/ttyUSB0; pick it in the COM Port combo), its hex log in $DSP_LOG
-# (default stubs/bin/display.log), the modem-line preload and the user32 library. The window opens
+# (default stubs/bin/display.log), the serial-line preload and the user32 library. The window opens
 # on $DISPLAY, or under xvfb-run when none is set.
 set -eu
 root=$(cd "$(dirname "$0")/.." && pwd)
