@@ -24,6 +24,9 @@ Public Class MainTabTests
         Assert.Equal("04 01 42 31 45 17", Sent(Sub() f.btnSetBaudRateTransport.PerformClick()))
         Assert.Equal({"9600", "E,7,1"}, Ui(Function() New String() {f.cobBaudRateSetting.Text, f.cobTransportSetting.Text}))
         Assert.Equal("Set BaudRate AND Parity SUCCESS", Status())
+        Assert.Equal("04 01 56 17", Sent(Sub() f.btnSetFirmwareVersion.PerformClick()))
+        Ui(Sub() f.MainFunctionTabPage.SelectedTab = f.Setting_TabPage)
+        Assert.Equal(String.Join(" ", Enumerable.Repeat("DB", 40)), Sent(Sub() f.btnFullLightTube.PerformClick()))
         UseDisplay()
     End Sub
 
