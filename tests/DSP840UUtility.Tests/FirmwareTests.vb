@@ -35,7 +35,17 @@ Public Class FirmwareTests
                                                  window.txtFilePath.Text = file
                                                  window.btnSend.PerformClick()
                                              End Sub))
-        Return AnswerBox("OK", 60)
+        Return AnswerOk(window)
+    End Function
+
+    ''' <summary>
+    ''' Answers the firmware window's box with OK and waits until the send has given the buttons
+    ''' back, so that the next click does not land on a disabled button.
+    ''' </summary>
+    Private Function AnswerOk(ByVal window As frmFirmwareUpdate) As String
+        Dim text As String = AnswerBox("OK", 60)
+        Wait(Function() CBool(window.Invoke(Function() window.btnClose.Enabled)))
+        Return text
     End Function
 
     Private Function WriteImage(ByVal name As String) As String
@@ -67,7 +77,7 @@ Public Class FirmwareTests
                                                  window.btnSend.PerformClick()
                                              End Sub))
         Assert.Equal("UnKnow file type ! Are you sure update firmware?", AnswerBox("Yes"))
-        Assert.Equal("DownLoad Firmware Success!!", AnswerBox("OK", 60))
+        Assert.Equal("DownLoad Firmware Success!!", AnswerOk(window))
         AssertStandInReceivedTheImage()
 
         window.Invoke(Sub() window.btnClose.PerformClick())
