@@ -67,8 +67,9 @@ Public Module Harness
         program.Start()
         ' bRunFun is set last in Load.
         Dim loaded As Reflection.FieldInfo = GetType(frmMain).GetField("bRunFun", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Wait(Function() Application.OpenForms.OfType(Of frmMain)().Any(Function(f) CBool(loaded.GetValue(f))))
-        m_Form = Application.OpenForms.OfType(Of frmMain)().First()
+        Dim started As Func(Of frmMain, Boolean) = Function(f) f IsNot m_Form AndAlso CBool(loaded.GetValue(f))
+        Wait(Function() Application.OpenForms.OfType(Of frmMain)().Any(started))
+        m_Form = Application.OpenForms.OfType(Of frmMain)().First(started)
         If first Then UseDisplay()
         Return m_Form
     End Function

@@ -30,6 +30,7 @@ Public Class SettingTabTests
                f.cobTransportSetting.Text = "E,7,1"
                f.Close()
            End Sub)
+        Wait(Function() f.IsDisposed)
         Dim again As frmMain = MainForm()
         Assert.NotSame(f, again)
         Assert.Equal({EchoPort, "2400", "E,7,1"}, Ui(Function() New String() {again.cobComportSetting.Text, again.cobBaudRateSetting.Text, again.cobTransportSetting.Text}))
