@@ -30,11 +30,15 @@ Public Class FirmwareTests
         Return Opened(Of frmFirmwareUpdate)()
     End Function
 
-    Private Function Send(ByVal window As frmFirmwareUpdate, ByVal file As String) As String
+    Private Sub StartSend(ByVal window As frmFirmwareUpdate, ByVal file As String)
         window.BeginInvoke(New MethodInvoker(Sub()
                                                  window.txtFilePath.Text = file
                                                  window.btnSend.PerformClick()
                                              End Sub))
+    End Sub
+
+    Private Function Send(ByVal window As frmFirmwareUpdate, ByVal file As String) As String
+        StartSend(window, file)
         Return AnswerOk(window)
     End Function
 
@@ -72,10 +76,7 @@ Public Class FirmwareTests
         AssertStandInReceivedTheImage()
 
         window.Invoke(Sub() window.cobUpdateFirmwareProtocol.Text = "XModem - CRC")
-        window.BeginInvoke(New MethodInvoker(Sub()
-                                                 window.txtFilePath.Text = WriteImage("dsp-test.HEX")
-                                                 window.btnSend.PerformClick()
-                                             End Sub))
+        StartSend(window, WriteImage("dsp-test.HEX"))
         Assert.Equal("UnKnow file type ! Are you sure update firmware?", AnswerBox("Yes"))
         Assert.Equal("DownLoad Firmware Success!!", AnswerOk(window))
         AssertStandInReceivedTheImage()
