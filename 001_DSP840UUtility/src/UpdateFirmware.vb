@@ -390,27 +390,34 @@ Public Class UpdateFirmware
 		Next
 
 		'Send EndSend command
-		EndSendData()
+		result = EndSendData()
 		m_sp.COMClose()
-		MsgBox("DownLoad Firmware Success!!", MsgBoxStyle.OkOnly, m_frmParent.Text)
+		If result <> 0 Then
+			MsgBox("Firmware Update FAILED!! [ Message: " & DSPClass.DSPERR.ErrorMessage(result) & " ]", MsgBoxStyle.Exclamation, m_frmParent.Text)
+		Else
+			MsgBox("DownLoad Firmware Success!!", MsgBoxStyle.OkOnly, m_frmParent.Text)
+		End If
 		m_frmDownLoadFirmware.pbDownLoadProgress.Value = 0
 	End Sub
-	Sub EndSendData()
+	Function EndSendData() As Integer
 		Dim reply(0) As Byte
 		Dim command(0) As Byte
 		Dim GoFirmware(1) As Byte
 		Dim result As Integer = -1
 		Dim RealCount As Integer = 0
+		Dim tries As Integer = 0
 
 		command(0) = &H4
 		'### send EndSend Command(0x04)
 		'          #### then, recieve  NAK (0x15)
 		'#### send EndSend Command(0x04)
 		'          #### then, recieve  ACK (0x06)
+		' After ten tries with no '>' the update has failed, and the result says so.
 		Do
 			result = m_sp.TransferCommand(command)
 			result = m_sp.Receive(reply, RealCount, 5, Asc(">"))
-		Loop While result <> 0
+			tries += 1
+		Loop While result <> 0 And tries < 10
 
 		'Firmware R Command , all firmware data had send  complete. 
 		'Let DSP run the new firmware. 
@@ -418,7 +425,8 @@ Public Class UpdateFirmware
 		GoFirmware(1) = &HD
 		m_sp.TransferCommand(GoFirmware)
 		setProcessValue(0)
-	End Sub
+		Return result
+	End Function
 	''' <summary>
 	''' XModem CRC-16 of one block: polynomial 0x1021, start value 0, bits taken high first. The
 	''' high byte goes out first in bCRC(0).

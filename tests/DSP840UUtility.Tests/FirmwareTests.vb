@@ -121,6 +121,16 @@ Public Class FirmwareTests
     End Sub
 
     <Fact>
+    Public Sub J4_NoPromptAfterTheLastBlockFailsTheUpdate()
+        ' LostPort's stand-in cannot store the image in a folder and leaves the line at the second 04.
+        Ui(Sub() f.cobComportSetting.Text = LostPort)
+        Dim window As frmFirmwareUpdate = OpenFirmwareForm()
+        Assert.StartsWith("Firmware Update FAILED!!", Send(window, WriteImage("dsp-test.BIN")))
+        window.Invoke(Sub() window.btnClose.PerformClick())
+        UseDisplay()
+    End Sub
+
+    <Fact>
     Public Sub CalCrcIsXModemCrc16AndCalBccTheSumModulo256()
         Dim update As UpdateFirmware = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(UpdateFirmware)), UpdateFirmware)
         Dim check() As Byte = Nothing

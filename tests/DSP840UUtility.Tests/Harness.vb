@@ -2,12 +2,14 @@
 
 ''' <summary>
 ''' Joins the tests to the program the way a user runs it: the display stand-in behind socat on
-''' DisplayPort, a line that echoes what it receives on EchoPort, and the program started through
-''' its own entry point on a thread of its own, driven through Invoke.
+''' DisplayPort, a line that echoes what it receives on EchoPort, a display stand-in on LostPort
+''' that leaves the line when it cannot store a firmware image, and the program started through its
+''' own entry point on a thread of its own, driven through Invoke.
 ''' </summary>
 Public Module Harness
     Public Const DisplayPort As String = "/dev/ttyUSB0"
     Public Const EchoPort As String = "/dev/ttyUSB1"
+    Public Const LostPort As String = "/dev/ttyUSB2"
     Public ReadOnly ImagePath As String = Path.Combine(Path.GetTempPath(), "dsp-standin-image.bin")
     Private ReadOnly m_Log As New List(Of String)
     Private m_Lines As List(Of Process)
@@ -20,13 +22,13 @@ Public Module Harness
             root = Path.GetDirectoryName(root.TrimEnd("/"c))
         Loop
         Dim standIn As String = Path.Combine(root, "stubs", "bin", "DisplayStandIn.exe")
-        m_Lines = New List(Of Process) From {StartLine(DisplayPort, "EXEC:mono " & standIn & " " & ImagePath), StartLine(EchoPort, "EXEC:cat")}
+        m_Lines = New List(Of Process) From {StartLine(DisplayPort, "EXEC:mono " & standIn & " " & ImagePath), StartLine(EchoPort, "EXEC:cat"), StartLine(LostPort, "EXEC:mono " & standIn & " " & Path.GetTempPath())}
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
-                                                           m_Lines.ForEach(Sub(line) line.Kill())
+                                                           m_Lines.ForEach(Sub(line) If Not line.HasExited Then line.Kill())
                                                            File.Delete(DisplayPort)
                                                            File.Delete(EchoPort)
                                                        End Sub
-        Wait(Function() File.Exists(DisplayPort) AndAlso File.Exists(EchoPort))
+        Wait(Function() File.Exists(DisplayPort) AndAlso File.Exists(EchoPort) AndAlso File.Exists(LostPort))
     End Sub
 
     Private Function StartLine(ByVal port As String, ByVal farEnd As String) As Process
