@@ -374,6 +374,7 @@ Public Class UpdateFirmware
 
             If result <> 0 Then
                 MsgBox("Firmware Update FAILED!! [ Message: " & DSPClass.DSPERR.ErrorMessage(result) & " ]", MsgBoxStyle.Exclamation, m_frmParent.Text)
+                br.Close()
                 m_sp.COMClose()
                 setProcessValue(0)
                 Exit Sub
@@ -388,6 +389,7 @@ Public Class UpdateFirmware
 				Buf(index) = &H1A
 			Next
 		Next
+		br.Close()
 
 		'Send EndSend command
 		result = EndSendData()
