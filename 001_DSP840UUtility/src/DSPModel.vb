@@ -478,7 +478,7 @@ Public Class DSPModel
         Dim iMsg As MsgBoxResult
 
 
-        iMsg = MsgBox(sMsg, MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, m_MainForm.Text)
+        iMsg = MsgBox(sMsg, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, m_MainForm.Text)
         ' The update form is created only on Yes. The 19200 in the prompt is the same default ini
         ' puts in cobSelBaudRAte.
         If (iMsg = MsgBoxResult.Yes) Then

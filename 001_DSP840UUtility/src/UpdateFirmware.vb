@@ -200,7 +200,6 @@ Public Class UpdateFirmware
 		Dim Style As MsgBoxStyle
 		Style = MsgBoxStyle.OkOnly
 		Style = Style Or MsgBoxStyle.YesNo
-		Style = Style Or MsgBoxStyle.Critical
 		Style = Style Or MsgBoxStyle.Question
 		' DefaultButton2 makes No the default, so Enter declines an unknown file type.
 		Style = Style Or MsgBoxStyle.DefaultButton2
