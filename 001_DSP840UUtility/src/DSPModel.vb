@@ -1268,8 +1268,8 @@ Public Class DSPModel
 
     ''' <summary>
     ''' Sends every code from start to final inclusive, both read in the radix chosen in
-    ''' cobSelAscii. Decimal "65" to "67" sends 65, 66, 67. start must not exceed final for the
-    ''' array to hold the range.
+    ''' cobSelAscii. Decimal "65" to "67" sends 65, 66, 67. A start above the final is refused as out
+    ''' of range.
     ''' </summary>
     Public Sub FillScreen(ByVal start As String, ByVal final As String)
         Dim bCmd() As Byte
@@ -1288,9 +1288,9 @@ Public Class DSPModel
                 msgTo = Val(final)
         End Select
 
-        If msgFrom > 255 Or msgTo > 255 Or msgFrom < 0 Or msgTo < 0 Then
-            ' Both ends are checked against 0 to 255 before the array is sized, so every element
-            ' fits in a Byte.
+        If msgFrom > 255 Or msgTo > 255 Or msgFrom < 0 Or msgTo < 0 Or msgFrom > msgTo Then
+            ' Both ends are checked against 0 to 255, and against each other, before the array is
+            ' sized, so every element fits in a Byte and the size is not negative.
             MsgBox("超出範圍", MsgBoxStyle.Exclamation, m_MainForm.Text)
             Exit Sub
         End If

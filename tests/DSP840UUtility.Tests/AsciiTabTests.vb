@@ -40,13 +40,15 @@ Public Class AsciiTabTests
     End Sub
 
     <Fact>
-    Public Sub FillScreenSendsTheRangeInTheViewsRadixAndRefusesOneOutOfRange()
+    Public Sub FillScreenSendsTheRangeInTheViewsRadixAndRefusesOneOutOfRangeOrReversed()
         Assert.Equal("41 42 43", Sent(Sub() Model().FillScreen("65", "67")))
         Assert.Equal("Fill ASCII Code SUCCESS", Status())
         Ui(Sub() f.cobSelAscii.Text = "Hexadecimal")
         Assert.Equal("7E 7F", Sent(Sub() Model().FillScreen("7E", "7F")))
         Ui(Sub() f.txtStatus.Text = "")
         f.BeginInvoke(New MethodInvoker(Sub() Model().FillScreen("FE", "100")))
+        Assert.Equal("超出範圍", AnswerBox("OK"))
+        f.BeginInvoke(New MethodInvoker(Sub() Model().FillScreen("43", "41")))
         Assert.Equal("超出範圍", AnswerBox("OK"))
         Assert.Equal("", Status())
     End Sub
