@@ -110,24 +110,29 @@ Public Class FirmwareTests
         window.Invoke(Sub() window.btnClose.PerformClick())
     End Sub
 
+    ''' <summary>
+    ''' Sends an image on the port named, closes the firmware window, points the Setting tab back at
+    ''' the display stand-in and returns the text of the box that ended the send.
+    ''' </summary>
+    Private Function SendOn(ByVal port As String) As String
+        Ui(Sub() f.cobComportSetting.Text = port)
+        Dim window As frmFirmwareUpdate = OpenFirmwareForm()
+        Dim text As String = Send(window, WriteImage("dsp-test.BIN"))
+        window.Invoke(Sub() window.btnClose.PerformClick())
+        UseDisplay()
+        Return text
+    End Function
+
     <Fact>
     Public Sub J4_NoAnswerToTheLoadCommandStopsTheUpdate()
         ' The echoing line answers the load command and 'x' with themselves, never with '>'.
-        Ui(Sub() f.cobComportSetting.Text = EchoPort)
-        Dim window As frmFirmwareUpdate = OpenFirmwareForm()
-        Assert.Equal("FirmWareCode, Unknown Reply!! Load", Send(window, WriteImage("dsp-test.BIN")))
-        window.Invoke(Sub() window.btnClose.PerformClick())
-        UseDisplay()
+        Assert.Equal("FirmWareCode, Unknown Reply!! Load", SendOn(EchoPort))
     End Sub
 
     <Fact>
     Public Sub J4_NoPromptAfterTheLastBlockFailsTheUpdate()
         ' LostPort's stand-in cannot store the image in a folder and leaves the line at the second 04.
-        Ui(Sub() f.cobComportSetting.Text = LostPort)
-        Dim window As frmFirmwareUpdate = OpenFirmwareForm()
-        Assert.StartsWith("Firmware Update FAILED!!", Send(window, WriteImage("dsp-test.BIN")))
-        window.Invoke(Sub() window.btnClose.PerformClick())
-        UseDisplay()
+        Assert.Equal("Firmware Update FAILED!! [ Message: ERR_RECEIVE_FAIL ]", SendOn(LostPort))
     End Sub
 
     <Fact>
