@@ -6,13 +6,13 @@
 set -eu
 root=$(cd "$(dirname "$0")/.." && pwd)
 bash "$root/stubs/build.sh"
-dotnet build "$root/001_DSP840UUtility/src/DSP840UUtility.vbproj" -nologo -v q
+dotnet build "$root/src/DSP840UUtility/DSP840UUtility.vbproj" -nologo -v q
 port=${DSP_PORT:-/dev/ttyUSB0}
 socat pty,raw,echo=0,link="$port" "EXEC:mono $root/stubs/bin/DisplayStandIn.exe $root/stubs/bin/received-firmware.bin" 2>"${DSP_LOG:-$root/stubs/bin/display.log}" &
 standin=$!
 trap 'kill $standin' EXIT
 export LD_PRELOAD=$root/stubs/bin/libptymodem.so LD_LIBRARY_PATH=$root/stubs/bin
-cd "$root/001_DSP840UUtility/src/bin/Debug/net48"
+cd "$root/src/DSP840UUtility/bin/Debug/net48"
 if [ -n "${DISPLAY:-}" ]; then
   mono DSP840UUtility.exe
 else
