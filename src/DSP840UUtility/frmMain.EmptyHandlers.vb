@@ -16,4 +16,13 @@ Partial Class frmMain
     Private Sub Main_BRANOVIK_TabPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Main_BRANOVIK_TabPage.Click
 
     End Sub
+
+    ''' <summary>
+    ''' Bound through Handles to the Enter event of gpOperation, which fires when focus moves into
+    ''' that group box. The name GroupBox1 does not match the control it handles. The body is empty,
+    ''' so entering the group does nothing.
+    ''' </summary>
+    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gpOperation.Enter
+
+    End Sub
 End Class
