@@ -6,7 +6,7 @@ Partial Class frmMain
     ''' can be renamed freely. Renaming the field means updating the clause. Assigning another
     ''' ComboBox to the field moves the subscription to the new instance.
     ''' </summary>
-    Private Sub ComboBox6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobSelTransport.SelectedIndexChanged
+    Private Sub cobSelTransport_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cobSelTransport.SelectedIndexChanged
 
     End Sub
     ''' <summary>
@@ -19,10 +19,9 @@ Partial Class frmMain
 
     ''' <summary>
     ''' Bound through Handles to the Enter event of gpOperation, which fires when focus moves into
-    ''' that group box. The name GroupBox1 does not match the control it handles. The body is empty,
-    ''' so entering the group does nothing.
+    ''' that group box. The body is empty, so entering the group does nothing.
     ''' </summary>
-    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gpOperation.Enter
+    Private Sub gpOperation_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gpOperation.Enter
 
     End Sub
 End Class

@@ -267,10 +267,7 @@ Partial Public Class frmMain
         Display.FillScreen(txtStart.Text, txtFinal.Text)
     End Sub
 
-    ''' <summary>
-    ''' Handles btnSendBlockAscii, not a control named Button1, and calls BreakFillScreen.
-    ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendBlockAscii.Click
+    Private Sub btnSendBlockAscii_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendBlockAscii.Click
         Display.BreakFillScreen()
     End Sub
 
