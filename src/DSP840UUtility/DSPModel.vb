@@ -967,7 +967,6 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub SwitchGroupA_B()
-        Dim reply As Integer
         Dim cmd() As Byte = New Byte(0 To 2) {&H1BS, &H5A, &H30S}
         m_MainForm.txtStatus.Text = "Switch Group A (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub

@@ -234,11 +234,9 @@ Public Class UpdateFirmware
 		Dim FirmWareCode(3) As Byte
 		Dim ProtocolCmd(3) As Byte
 		Dim ErrMsg As String = ""
-		Dim CalcBCC As CalProtocol
 		Dim Reply(0) As Byte
 		Dim result As Integer
 		Dim RealCount As Integer
-		Dim commandData As Byte()
 
 		'select firmware code (the frist code of FirmWareCode)
 		'if select PX, FirmWareCode(0) = Asc("P")
@@ -252,7 +250,7 @@ Public Class UpdateFirmware
 				FirmWareCode(0) = Asc("Z")
 			Case Else
                 ErrMsg = "Unknown Firmware Code Item!!"
-                MsgBox(ErrMsg, MsgBoxStyle.Exclamation, CType(m_frmParent, Form).Text)
+                MsgBox(ErrMsg, MsgBoxStyle.Exclamation, m_frmParent.Text)
                 Exit Sub
         End Select
 
@@ -271,7 +269,7 @@ Public Class UpdateFirmware
             result = m_sp.TransferCommandAndReply(New Byte() {Asc("x")}, Reply, 0, 300, Asc(">"))
         End If
         If result <> 0 Then
-            MsgBox(ErrMsg & " Load", MsgBoxStyle.Exclamation, CType(m_frmParent, Form).Text)
+            MsgBox(ErrMsg & " Load", MsgBoxStyle.Exclamation, m_frmParent.Text)
             ' R and CR, the same sequence EndSendData sends to run the firmware, go out before
             ' giving up.
             m_sp.TransferCommand(New Byte() {Asc("R"), &HD})
@@ -281,7 +279,7 @@ Public Class UpdateFirmware
         Array.Clear(Reply, 0, Reply.Length)
         result = m_sp.TransferCommandAndReply(FirmWareErase, Reply, 0, 300, Asc(">"))
         If result <> 0 Then
-            MsgBox(ErrMsg & " Erase", MsgBoxStyle.Exclamation, CType(m_frmParent, Form).Text)
+            MsgBox(ErrMsg & " Erase", MsgBoxStyle.Exclamation, m_frmParent.Text)
             Exit Sub
         End If
 
@@ -307,7 +305,7 @@ Public Class UpdateFirmware
                     Exit Sub
                 End If
         End Select
-        MsgBox(ErrMsg & " BeginUpload", MsgBoxStyle.Exclamation, CType(m_frmParent, Form).Text)
+        MsgBox(ErrMsg & " BeginUpload", MsgBoxStyle.Exclamation, m_frmParent.Text)
     End Sub
     Protected Sub setProcessValue(ByVal value As Integer)
         m_frmDownLoadFirmware.pbDownLoadProgress.Value = value
@@ -434,8 +432,7 @@ Public Class UpdateFirmware
 	''' </summary>
 	Sub CalCRC(ByRef bData() As Byte, ByRef bCRC() As Byte)
 		Dim Index As Integer
-		Dim i, j, lastIndex As Integer
-		Dim x As Long
+		Dim j, lastIndex As Integer
 		Dim t As Long
         Dim tstr As String
 		Dim res As Long = 0
