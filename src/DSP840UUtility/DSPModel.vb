@@ -83,10 +83,9 @@ Public Class DSPModel
         'Serial Port Control
         m_SP = New DSPClass.RS232
 
-        ' Copies the four page titles into m_saTabPage. The source array's length must not exceed
-        ' m_saTabPage's 4 slots.
-        Array.Copy(New String() {"Setting", "Main(BRANOVIK)", "Adv.(EPSON)", "Send by ASCII"}, m_saTabPage, New String() {"Setting", "Main(BRANOVIK)", "Adv.(EPSON)", "Send by ASCII"}.Length)
-        Array.Copy(New Boolean() {True, True, True, True}, m_baTabPageEnable, New Boolean() {True, True, True, True}.Length)
+        ' The four page titles, in tab order.
+        m_saTabPage = New String() {"Setting", "Main(BRANOVIK)", "Adv.(EPSON)", "Send by ASCII"}
+        m_baTabPageEnable = New Boolean() {True, True, True, True}
 
         iniCmdDataStruct(m_staParityItems, New String() {"N,8,1", "O,7,1", "E,7,1"}, New Byte() {&H4EI, &H4FI, &H45I})
         iniCmdDataStruct(m_staIntationalConde, New String() {"0- U.S.A", "1- France", "2- Germany", "3- U.K.", "4- Denmark I", "5- Sweden", "6- Italy", "7- Spain", "8- Japan", "9- Norway", "A- Denmark II", "B- East Europe", "C- Russian", _

@@ -122,7 +122,6 @@ Public Class RS232
 
     'Send command. Returns port information
     Function TransferCommand(ByRef bCmd As Byte()) As Integer
-        Dim iReturn As Integer
         Try
             'Open port
             Me.COMOpen()
@@ -132,15 +131,12 @@ Public Class RS232
             Me.m_rs232.Write(bCmd, 0, bCmd.Length)
             'Close port
             Me.isPortClose()
-            'return
-            iReturn = DSPClass.DSPERR.SUCCESS
-            Return iReturn
+            Return DSPClass.DSPERR.SUCCESS
         Catch ex As Exception
             ' Any failure, including a write timeout, is reported as ERR_PORT_OPEN_FAILED and
             ' closes the port whatever the keep flags say.
             If Me.m_rs232.IsOpen Then Me.m_rs232.Close()
-            iReturn = DSPClass.DSPERR.ERR_PORT_OPEN_FAILED
-            Return iReturn
+            Return DSPClass.DSPERR.ERR_PORT_OPEN_FAILED
         End Try
     End Function
 
@@ -148,9 +144,6 @@ Public Class RS232
     Function TransferCommandAndReply(ByRef bCmd As Byte(), ByRef bReceive As Byte(), _
                                      Optional ByRef offset As Integer = 0, Optional ByVal MaxRead As Integer = 5, _
                                      Optional ByVal EndChar As Byte = 0) As Integer
-        'Initialization
-        Dim iReturn As Integer
-
         ' Closing is left to Receive; offset comes back as Receive leaves it.
         Try
             'Open port
@@ -161,14 +154,10 @@ Public Class RS232
             Me.m_rs232.Write(bCmd, 0, bCmd.Length)
 
             'Returns serial information  
-            iReturn = Me.Receive(bReceive, offset, MaxRead, EndChar)
-
-            'Return information
-            Return iReturn
+            Return Me.Receive(bReceive, offset, MaxRead, EndChar)
         Catch ex As Exception
             If Me.m_rs232.IsOpen Then Me.m_rs232.Close()
-            iReturn = DSPClass.DSPERR.ERR_PORT_OPEN_FAILED
-            Return iReturn
+            Return DSPClass.DSPERR.ERR_PORT_OPEN_FAILED
         End Try
     End Function
 
