@@ -645,9 +645,9 @@ Public Class DSPModel
         Dim RtnData(0 To 0) As Byte
         Dim reply As Integer
         Dim HandleyName As String = "Set BaudRate AND Parity "
-        cmd(0) = &H4S 'EOT
+        cmd(0) = EOT
 
-        cmd(1) = &H1S 'SOH
+        cmd(1) = SOH
 
         cmd(2) = &H42S 'B
 
@@ -663,7 +663,7 @@ Public Class DSPModel
 
         cmd(4) = sdataRtn.CmdHex
 
-        cmd(5) = &H17S 'ETB
+        cmd(5) = ETB
 
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 5, 0)
 
@@ -686,9 +686,9 @@ Public Class DSPModel
         Dim reply As Integer
         Dim HandleyName As String = "Set InterNation Code Table "
 
-        cmd(0) = &H4S 'EOT
+        cmd(0) = EOT
 
-        cmd(1) = &H1S 'SOH
+        cmd(1) = SOH
 
         cmd(2) = &H49S 'I
 
@@ -697,7 +697,7 @@ Public Class DSPModel
 
         cmd(3) = sdataRtn.CmdHex
 
-        cmd(4) = &H17S 'ETB
+        cmd(4) = ETB
 
         ' Unlike the baud-rate command, success here rests on the return code alone. RtnData is
         ' not examined.
@@ -717,9 +717,9 @@ Public Class DSPModel
         Dim reply As Integer
         Dim HandleyName As String = "Save Msg To Layer "
 
-        cmd(0) = &H4S 'EOT
+        cmd(0) = EOT
 
-        cmd(1) = &H1S 'SOH
+        cmd(1) = SOH
 
         cmd(2) = &H53S 'S
 
@@ -727,7 +727,7 @@ Public Class DSPModel
         ' layers fit, and nudSaveViewMsgToLayer limits it to 1 to 3.
         cmd(3) = Asc(CStr(iLayer))
 
-        cmd(4) = &H17S 'ETB
+        cmd(4) = ETB
 
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
@@ -745,9 +745,9 @@ Public Class DSPModel
         Dim reply As Integer
         Dim HandleyName As String = "Set Cursor Position "
 
-        cmd(0) = &H4S 'EOT
+        cmd(0) = EOT
 
-        cmd(1) = &H1S 'SOH
+        cmd(1) = SOH
 
         cmd(2) = &H50S 'P
 
@@ -755,7 +755,7 @@ Public Class DSPModel
         ' 1 to 40, so the byte stays at most &H58.
         cmd(3) = &H30S + iPosition
 
-        cmd(4) = &H17S 'ETB
+        cmd(4) = ETB
 
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
@@ -774,16 +774,16 @@ Public Class DSPModel
         Dim reply As Integer
         Dim HandleyName As String = "Clear Specific Display Area "
 
-        cmd(0) = &H4S 'EOT
+        cmd(0) = EOT
 
-        cmd(1) = &H1S 'SOH
+        cmd(1) = SOH
 
         cmd(2) = &H43S 'C
         ' Both ends use the same &H30 offset as the cursor position. Nothing here checks that
         ' iForm is not greater than iTo.
         cmd(3) = &H30S + iForm
         cmd(4) = &H30S + iTo
-        cmd(5) = &H17S 'ETB
+        cmd(5) = ETB
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
         If reply = DSPClass.DSPERR.ERR_SUCCESS Then
@@ -802,9 +802,9 @@ Public Class DSPModel
         Dim HandleyName As String = "DEMO Save Msg "
         Dim sdataRtn As COMMANDDATA
 
-        cmd(0) = &H4S 'EOT
+        cmd(0) = EOT
 
-        cmd(1) = &H1S 'SOH
+        cmd(1) = SOH
 
         cmd(2) = &H44S 'D
 
@@ -819,7 +819,7 @@ Public Class DSPModel
         cmd(4) = sdataRtn.CmdHex
 
 
-        cmd(5) = &H17S 'ETB
+        cmd(5) = ETB
 
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
@@ -856,7 +856,7 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub GetMsg_A(ByVal txtmsg As TextBox)
-        Dim cmd() As Byte = New Byte(0 To 3) {&H4S, &H1S, &H54S, &H17S}
+        Dim cmd() As Byte = New Byte(0 To 3) {EOT, SOH, &H54S, ETB}
         Dim HandleName As String = "Get Display View Msg "
         Dim sMsg As String = ""
         Dim sData(0 To 0) As Byte
@@ -866,7 +866,7 @@ Public Class DSPModel
 
         ' The reply counts only when it starts with 1 (SOH) and its last byte is ETB. Both are
         ' dropped before the text is shown.
-        If sData(0) = 1 And sData(UBound(sData)) = &H17S And reply = DSPClass.DSPERR.ERR_SUCCESS Then
+        If sData(0) = SOH And sData(UBound(sData)) = ETB And reply = DSPClass.DSPERR.ERR_SUCCESS Then
             'Converts the byte array to a string array
             Dim sStr() As String = Array.ConvertAll(Of Byte, String)(sData, AddressOf ByteToString)
             'Joins the string array into one message
@@ -882,7 +882,7 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub QueryFirmwareVersion_A(ByVal txtVersion As TextBox)
-        Dim cmd() As Byte = New Byte(0 To 3) {&H4S, &H1S, &H56S, &H17S}
+        Dim cmd() As Byte = New Byte(0 To 3) {EOT, SOH, &H56S, ETB}
         Dim HandleName As String = "Get FirmwareVersion "
         Dim sMsg As String = ""
         Dim sData(0 To 0) As Byte
@@ -916,15 +916,15 @@ Public Class DSPModel
         Dim reply As Integer
         Dim HandleyName As String = "Set Msg Mode Reboot "
 
-        cmd(0) = &H4S 'EOT
-        cmd(1) = &H1S 'SOH
+        cmd(0) = EOT
+        cmd(1) = SOH
         cmd(2) = &H4FS
         m_sFindKey = MsgStatus
         sdataRtn = Array.Find(Of COMMANDDATA)(m_staRebootModeShowMsg, AddressOf SearchDataFormCmdData)
 
         cmd(3) = sdataRtn.CmdHex
 
-        cmd(4) = &H17S 'ETB
+        cmd(4) = ETB
 
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
@@ -952,7 +952,7 @@ Public Class DSPModel
 
         Dim cmd(0 To 1) As Byte
         Dim sdataRtn As COMMANDDATA
-        cmd(0) = &H1BS
+        cmd(0) = ESC
         m_sFindKey = DeviceStatus
         sdataRtn = Array.Find(Of COMMANDDATA)(m_staBRANOVIKPeripheralDevice, AddressOf SearchDataFormCmdData)
         cmd(1) = sdataRtn.CmdHex
@@ -961,12 +961,12 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub SwitchGroupB_A()
-        Dim cmd() As Byte = New Byte(0 To 2) {&H1BS, &H5A, &H31S}
+        Dim cmd() As Byte = New Byte(0 To 2) {ESC, &H5A, &H31S}
         m_MainForm.txtStatus.Text = "Switch Group B " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
 
     Public Overridable Sub SwitchGroupA_B()
-        Dim cmd() As Byte = New Byte(0 To 2) {&H1BS, &H5A, &H30S}
+        Dim cmd() As Byte = New Byte(0 To 2) {ESC, &H5A, &H30S}
         m_MainForm.txtStatus.Text = "Switch Group A (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
 
@@ -992,7 +992,7 @@ Public Class DSPModel
     End Function
 
     Public Overridable Sub SetPeriPheralDevice_B(ByVal PeripheralDevice As String)
-        Dim cmd() As Byte = New Byte(0 To 2) {&H1BS, &H3D, 0}
+        Dim cmd() As Byte = New Byte(0 To 2) {ESC, &H3D, 0}
         Dim sdataRtn As COMMANDDATA
 
         m_sFindKey = PeripheralDevice
@@ -1002,13 +1002,13 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub InitDisplay_B()
-        Dim cmd() As Byte = New Byte(0 To 1) {&H1BS, &H40S}
+        Dim cmd() As Byte = New Byte(0 To 1) {ESC, &H40S}
 
         m_MainForm.txtStatus.Text = "Inittialization Display (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
 
     Public Overridable Sub SetInternationalCharacterSet_B(ByVal international As String)
-        Dim cmd() As Byte = New Byte(0 To 2) {&H1BS, &H52, 0}
+        Dim cmd() As Byte = New Byte(0 To 2) {ESC, &H52, 0}
         Dim sdataRtn As COMMANDDATA
 
         m_sFindKey = international
@@ -1018,7 +1018,7 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub SetDisplayMode_B(ByVal dispMode As String)
-        Dim cmd() As Byte = New Byte(0 To 1) {&H1FS, 0}
+        Dim cmd() As Byte = New Byte(0 To 1) {US, 0}
         Dim sdataRtn As COMMANDDATA
         m_sFindKey = dispMode
         sdataRtn = Array.Find(Of COMMANDDATA)(m_staOperationMode, AddressOf SearchDataFormCmdData)
@@ -1027,7 +1027,7 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub SetCursorMode_B(ByVal btn As Button)
-        Dim cmd() As Byte = New Byte(0 To 2) {&H1FS, &H43S, 0}
+        Dim cmd() As Byte = New Byte(0 To 2) {US, &H43S, 0}
 
         ' The button caption holds the cursor state. The frame sends the state named on the
         ' caption, and the caption then flips to the opposite action. Any other caption sends 0.
@@ -1046,7 +1046,7 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub SetBlinkSpeed_B(ByVal blinkspeed As Integer)
-        Dim cmd() As Byte = New Byte(0 To 2) {&H1FS, &H45S, 0}
+        Dim cmd() As Byte = New Byte(0 To 2) {US, &H45S, 0}
         ' Convert.ToByte throws OverflowException outside 0 to 255. nudBlink and nudExpand are
         ' limited to that range in ini.
         cmd(2) = Convert.ToByte(blinkspeed)
@@ -1054,13 +1054,13 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub SetExpand_B(ByVal Expand As Integer)
-        Dim cmd() As Byte = New Byte(0 To 2) {&H1BS, &H74S, 0}
+        Dim cmd() As Byte = New Byte(0 To 2) {ESC, &H74S, 0}
         cmd(2) = Convert.ToByte(Expand)
         m_MainForm.txtStatus.Text = "Set Codepage (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
 
     Public Overridable Sub ReverseCharacter_B(ByVal btn As Button)
-        Dim cmd() As Byte = New Byte(0 To 2) {&H1FS, &H72, 0}
+        Dim cmd() As Byte = New Byte(0 To 2) {US, &H72, 0}
         Dim sText As String = btn.Text
 
         ' Same caption toggle as SetCursorMode_B, but the status shows the caption from before the
@@ -1077,31 +1077,31 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub SelfTest_B()
-        Dim cmd() As Byte = New Byte(0 To 1) {&H1FS, &H40S}
+        Dim cmd() As Byte = New Byte(0 To 1) {US, &H40S}
 
         m_MainForm.txtStatus.Text = "SelfTest (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
 
     Public Overridable Sub CursorMoveUp_B()
-        Dim cmd() As Byte = New Byte(0 To 1) {&H1FS, &HAS}
+        Dim cmd() As Byte = New Byte(0 To 1) {US, &HAS}
 
         m_MainForm.txtStatus.Text = "Move Cursor Up (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
 
     Public Overridable Sub CursorMoveMostRight_B()
-        Dim cmd() As Byte = New Byte(0 To 1) {&H1FS, &HDS}
+        Dim cmd() As Byte = New Byte(0 To 1) {US, &HDS}
 
         m_MainForm.txtStatus.Text = "Move the cursor to the right end of line (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
 
     Public Overridable Sub CursorMoveBottomRightEnd_B()
-        Dim cmd() As Byte = New Byte(0 To 1) {&H1FS, &H42S}
+        Dim cmd() As Byte = New Byte(0 To 1) {US, &H42S}
 
         m_MainForm.txtStatus.Text = "Move the cursor to the right bottom of screen (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
 
     Public Overridable Sub CursorMoveSpecifiedPosition_B(ByVal row As Integer, ByVal col As Integer)
-        Dim cmd() As Byte = New Byte(0 To 3) {&H1FS, &H24S, 0, 0}
+        Dim cmd() As Byte = New Byte(0 To 3) {US, &H24S, 0, 0}
 
         ' Column goes before row in this frame. nudCol and nudRow limit them to 1 to 20 and 1 to
         ' 2.
@@ -1147,7 +1147,7 @@ Public Class DSPModel
     End Sub
 
     Public Overridable Sub ClearCursorLine_B()
-        Dim cmd() As Byte = New Byte(0 To 0) {&H18S}
+        Dim cmd() As Byte = New Byte(0 To 0) {CAN}
 
         m_MainForm.txtStatus.Text = "Clear Cursor Line (B) " & DSPClass.DSPERR.ErrorMessage(m_SP.TransferCommand(cmd))
     End Sub
@@ -1320,7 +1320,7 @@ Public Class DSPModel
                 If (start.Length <= 0) Then start = "33"
                 ' 39 is added rather than 40 because the end is inclusive: start 33 ends at 72,
                 ' which is 40 codes.
-                ifrom = Val(start) + 40 - 1
+                ifrom = Val(start) + m_iDSPMax - 1
                 If (ifrom > &HFF) Then
                     ifrom = &HFF
                 End If
@@ -1330,7 +1330,7 @@ Public Class DSPModel
 
             Case "Hexadecimal+Symbol", "Hexadecimal"
                 If (start.Length <= 0) Then start = "21"
-                ifrom = Val("&H" & start) + 40 - 1
+                ifrom = Val("&H" & start) + m_iDSPMax - 1
                 If (ifrom > &HFF) Then
                     ifrom = &HFF
                 End If

@@ -229,7 +229,7 @@ Public Class UpdateFirmware
 	''' protocol. Each step must succeed before the next is sent.
 	''' </summary>
 	Sub SetFirmwareUpdateMode()
-		Dim FirmWareLoad() As Byte = {&H1B, &H4C, &H6F, &H61, &H64}
+		Dim FirmWareLoad() As Byte = {DSPModel.ESC, &H4C, &H6F, &H61, &H64}
 		Dim FirmWareErase() As Byte = {&H58, &H41, &HD}
 		Dim FirmWareCode(3) As Byte
 		Dim ProtocolCmd(3) As Byte
@@ -291,7 +291,7 @@ Public Class UpdateFirmware
         'NAK(0x15) for checksum, BeginUpload(0x43) for CRC
         Select Case m_frmDownLoadFirmware.cobUpdateFirmwareProtocol.Text
             Case m_ProtocolItems(0)
-                result = m_sp.TransferCommandAndReply(FirmWareCode, Reply, RealCount, 300, &H15)
+                result = m_sp.TransferCommandAndReply(FirmWareCode, Reply, RealCount, 300, DSPModel.NAK)
                 If result = 0 Then
                     ' Exit Sub leaves the message below for a failed start reply or a protocol
                     ' text matching neither item.
@@ -346,7 +346,7 @@ Public Class UpdateFirmware
         For count3 = 1 To count2
             br.Read(Buf, 0, Buf.Length)
             CalMethod(Buf, crcData)
-            command(0) = 1 ' 0x01 : [SOH] char
+            command(0) = DSPModel.SOH
             ' Block numbers start at 1 and wrap from 255 to 0. The next byte is the complement, so
             ' block 3 starts 01 03 FC.
             command(1) = count3 Mod 256 'command(0) to command(2) total length is 3bytes.
@@ -367,7 +367,7 @@ Public Class UpdateFirmware
 
             ' Every block must be answered with ACK (0x06). Any other result ends the whole update
             ' with no resend.
-            result = m_sp.TransferCommandAndReply(commandData, Reply, 0, 500, &H6)
+            result = m_sp.TransferCommandAndReply(commandData, Reply, 0, 500, DSPModel.ACK)
 
             If result <> 0 Then
                 MsgBox("Firmware Update FAILED!! [ Message: " & DSPClass.DSPERR.ErrorMessage(result) & " ]", MsgBoxStyle.Exclamation, m_frmParent.Text)
@@ -383,7 +383,7 @@ Public Class UpdateFirmware
 			' Refilling with 0x1A leaves 0x1A in the unread tail of a short later read, so the
 			' 104-byte block above carries 24 such bytes.
 			For index As Integer = 0 To Buf.Length - 1
-				Buf(index) = &H1A
+				Buf(index) = DSPModel.EOF_DSP
 			Next
 		Next
 		br.Close()
@@ -406,7 +406,7 @@ Public Class UpdateFirmware
 		Dim RealCount As Integer = 0
 		Dim tries As Integer = 0
 
-		command(0) = &H4
+		command(0) = DSPModel.EOT
 		'### send EndSend Command(0x04)
 		'          #### then, recieve  NAK (0x15)
 		'#### send EndSend Command(0x04)
