@@ -203,10 +203,10 @@ Public Class DSPModel
 
     Public Sub iniSendByAscii(ByVal viewStatus As String)
         Dim btn As Integer
-        Dim color As Integer
+        Dim cellTop As Integer
         Dim btnarray(0 To 255) As String
-        Dim sListY0 As Integer 'left
-        Dim sListY1 As Integer 'top
+        Dim cellLeft As Integer
+        Dim headerTop As Integer
 
         Dim height, width As Integer
         Dim sFont As Font
@@ -218,11 +218,11 @@ Public Class DSPModel
         Dim fontsize As Integer 'to get fontssize
         fontsize = m_MainForm.MainFunctionTabPage.Height / 70
         sFont = New Font("PMingLiU", fontsize, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        sListY0 = 0
-        sListY1 = 0
-        Dim fontColor As Integer
-        sListY0 = 5
-        sListY1 = 30
+        cellLeft = 0
+        headerTop = 0
+        Dim row, column As Integer
+        cellLeft = 5
+        headerTop = 30
 
         'X is top
         Select Case viewStatus
@@ -298,9 +298,8 @@ Public Class DSPModel
 
         End Select
 
-        ' color holds the running top coordinate in this method, not a colour. The first row label
-        ' goes one cell below the header row.
-        color = sListY1 + height 'get top average
+        ' The first row label goes one cell below the header row.
+        cellTop = headerTop + height 'get top average
 
         'top
         For btn = 0 To 15
@@ -312,9 +311,9 @@ Public Class DSPModel
 
                 labAsciiY(btn).Width = width
                 labAsciiY(btn).Height = height
-                labAsciiY(btn).Top = color
-                color = color + height
-                labAsciiY(btn).Left = sListY0
+                labAsciiY(btn).Top = cellTop
+                cellTop = cellTop + height
+                labAsciiY(btn).Left = cellLeft
             End If
             labAsciiY(btn).Text = yTextArray(btn)
         Next btn
@@ -324,28 +323,28 @@ Public Class DSPModel
             ' The grid is column-major: code btn sits in column btn \ 16 and row btn Mod 16. Each
             ' multiple of 16 starts a new column, so the left edge moves by one cell width and the
             ' top resets to the header row.
-            fontColor = btn Mod 16
-            If (fontColor = 0 Or fontColor = 16) Then
+            row = btn Mod 16
+            If (row = 0 Or row = 16) Then
                 ' btn is a multiple of 16 here, so the division is exact and gives the column 0 to
                 ' 15. In Decimal mode code 65 sits under column label 64 in row 1; in Hexadecimal
                 ' mode it sits under 4 in row 1.
-                fontColor = btn / 16
+                column = btn / 16
 
-                If labAsciiX(fontColor) Is Nothing Then
-                    labAsciiX(fontColor) = New Label
-                    m_MainForm.Send_by_ASCII_TabPage.Controls.Add(labAsciiX(fontColor))
-                    labAsciiX(fontColor).TextAlign = ContentAlignment.MiddleCenter
-                    sListY0 = sListY0 + width
-                    color = sListY1
-                    labAsciiX(fontColor).Font = sFont
+                If labAsciiX(column) Is Nothing Then
+                    labAsciiX(column) = New Label
+                    m_MainForm.Send_by_ASCII_TabPage.Controls.Add(labAsciiX(column))
+                    labAsciiX(column).TextAlign = ContentAlignment.MiddleCenter
+                    cellLeft = cellLeft + width
+                    cellTop = headerTop
+                    labAsciiX(column).Font = sFont
 
-                    labAsciiX(fontColor).Width = width
-                    labAsciiX(fontColor).Height = height
-                    labAsciiX(fontColor).Top = color
-                    labAsciiX(fontColor).Left = sListY0
+                    labAsciiX(column).Width = width
+                    labAsciiX(column).Height = height
+                    labAsciiX(column).Top = cellTop
+                    labAsciiX(column).Left = cellLeft
 
                 End If
-                labAsciiX(fontColor).Text = xTextArray(fontColor)
+                labAsciiX(column).Text = xTextArray(column)
 
             End If
 
@@ -361,9 +360,9 @@ Public Class DSPModel
 
                 btnAscii(btn).Width = width
                 btnAscii(btn).Height = height
-                color = color + height
-                btnAscii(btn).Top = color
-                btnAscii(btn).Left = sListY0
+                cellTop = cellTop + height
+                btnAscii(btn).Top = cellTop
+                btnAscii(btn).Left = cellLeft
                 ' TabIndex carries the code the button sends (0 to 255). Changing it, or
                 ' reordering tab stops, changes what ButtonASCII_Click transmits.
                 btnAscii(btn).TabIndex = btn
@@ -1360,7 +1359,7 @@ Public Class DSPModel
         Dim sListY0 As Integer = 0
         Dim sListY1 As Integer = 0
         Dim len As Integer
-        Dim fontttt As Font
+        Dim sFont As Font
         Dim widh, heig As Integer
         Dim tmpLen As Integer
 
@@ -1408,7 +1407,7 @@ Public Class DSPModel
 
         'get fontsize
         m_Fontsize = heig / 60
-        fontttt = New Font("PMingLiU", m_Fontsize, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        sFont = New Font("PMingLiU", m_Fontsize, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 
         ' tmpLen and len are the layout grid units: one eighth of the tab width by one
         ' twenty-second of its height. They are taken before the tab control is resized below, so
@@ -1420,7 +1419,7 @@ Public Class DSPModel
         ' m_iDSPCol (20) is reused here as a pixel margin, not as a column count.
         m_MainForm.MainFunctionTabPage.Location = New System.Drawing.Point(m_iDSPCol, 10)
         m_MainForm.MainFunctionTabPage.Size = New Size(widh * 0.9, heig * 0.85)
-        m_MainForm.MainFunctionTabPage.Font = fontttt
+        m_MainForm.MainFunctionTabPage.Font = sFont
 
         sListY1 = m_MainForm.MainFunctionTabPage.Location.X
         sListY0 = m_MainForm.MainFunctionTabPage.Location.Y + m_MainForm.MainFunctionTabPage.Height + gpWidth
@@ -1822,32 +1821,32 @@ Public Class DSPModel
             m_MainForm.btnIni.Size = New System.Drawing.Size(tmpLen, len * 2)
             m_MainForm.btnIni.Location = New System.Drawing.Point(sListY1, sListY0)
 
-            m_MainForm.btnIni.Font = fontttt
+            m_MainForm.btnIni.Font = sFont
 
             sListY1 = sListY1 + m_MainForm.btnIni.Width
             m_MainForm.btnClearScreen.Size = New System.Drawing.Size(tmpLen, len * 2)
             m_MainForm.btnClearScreen.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnClearScreen.Font = fontttt
+            m_MainForm.btnClearScreen.Font = sFont
 
             sListY1 = sListY1 + m_MainForm.btnClearScreen.Width
             m_MainForm.btnClearCursorLine.Size = New System.Drawing.Size(tmpLen * 1.5, len * 2)
             m_MainForm.btnClearCursorLine.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnClearCursorLine.Font = fontttt
+            m_MainForm.btnClearCursorLine.Font = sFont
 
             sListY1 = sListY1 + m_MainForm.btnClearCursorLine.Width
             m_MainForm.btnReverseColor.Size = New System.Drawing.Size(tmpLen, len * 2)
             m_MainForm.btnReverseColor.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnReverseColor.Font = fontttt
+            m_MainForm.btnReverseColor.Font = sFont
 
             sListY1 = sListY1 + m_MainForm.btnReverseColor.Width
             m_MainForm.btnDisplayCursor.Size = New System.Drawing.Size(tmpLen, len * 2)
             m_MainForm.btnDisplayCursor.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnDisplayCursor.Font = fontttt
+            m_MainForm.btnDisplayCursor.Font = sFont
 
             sListY1 = sListY1 + m_MainForm.btnDisplayCursor.Width
             m_MainForm.btnSelfTest.Size = New System.Drawing.Size(tmpLen, len * 2)
             m_MainForm.btnSelfTest.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnSelfTest.Font = fontttt
+            m_MainForm.btnSelfTest.Font = sFont
 
             'next group
             sListY1 = m_MainForm.gpOperation.Location.X
@@ -1882,24 +1881,24 @@ Public Class DSPModel
 
             m_MainForm.btnSetCursorMoveUp.Size = New System.Drawing.Size(tmpLen * 1.3, len * 2)
             m_MainForm.btnSetCursorMoveUp.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnSetCursorMoveUp.Font = fontttt
+            m_MainForm.btnSetCursorMoveUp.Font = sFont
 
             sListY1 = sListY1 + m_MainForm.btnSetCursorMoveUp.Width + gpWidth
             m_MainForm.btnSetCursorMoveLeft.Size = New System.Drawing.Size(tmpLen * 1.2, len * 2)
             m_MainForm.btnSetCursorMoveLeft.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnSetCursorMoveLeft.Font = fontttt
+            m_MainForm.btnSetCursorMoveLeft.Font = sFont
 
             sListY0 = sListY0 + m_MainForm.btnSetCursorMoveUp.Height
             sListY1 = m_MainForm.btnSetCursorHome.Location.X
 
             m_MainForm.btnSetCursorMoveDown.Size = New System.Drawing.Size(tmpLen * 1.3, len * 2)
             m_MainForm.btnSetCursorMoveDown.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnSetCursorMoveDown.Font = fontttt
+            m_MainForm.btnSetCursorMoveDown.Font = sFont
 
             sListY1 = m_MainForm.btnSetCursorMoveLeft.Location.X
             m_MainForm.btnSetCursorMoveRight.Size = New System.Drawing.Size(tmpLen * 1.2, len * 2)
             m_MainForm.btnSetCursorMoveRight.Location = New System.Drawing.Point(sListY1, sListY0)
-            m_MainForm.btnSetCursorMoveRight.Font = fontttt
+            m_MainForm.btnSetCursorMoveRight.Font = sFont
 
             'next row 
             sListY0 = m_MainForm.gpCursorJp.Location.Y
@@ -1982,15 +1981,15 @@ Public Class DSPModel
     ''' before adjustSize.
     ''' </summary>
     Protected Sub adjustSendByAscii()
-        Dim sListY0 As Integer 'left
-        Dim sListY1 As Integer 'top
-        Dim sListX1 As Integer
+        Dim cellLeft As Integer
+        Dim headerTop As Integer
+        Dim row, column As Integer
         Dim gpWidth As Integer = 3
-        Dim backLen As Integer
-        Dim fontttt As Font
-        Dim width, height, color As Integer
-        sListY0 = 0
-        sListY1 = 0
+        Dim cellTop As Integer
+        Dim sFont As Font
+        Dim width, height, code As Integer
+        cellLeft = 0
+        headerTop = 0
 
         If Not (m_baTabPageEnable(3)) Then
             Exit Sub
@@ -1999,58 +1998,57 @@ Public Class DSPModel
         width = m_MainForm.MainFunctionTabPage.Width / 8
         height = m_MainForm.MainFunctionTabPage.Height / 22
         'get fontsize
-        fontttt = New Font("PMingLiU", m_Fontsize * 0.7, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        sFont = New Font("PMingLiU", m_Fontsize * 0.7, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 
-        sListY0 = 10
-        sListY1 = 10
+        cellLeft = 10
+        headerTop = 10
         m_MainForm.labChrView.Size = New System.Drawing.Size(width, height)
-        m_MainForm.labChrView.Location = New System.Drawing.Point(sListY0, sListY1)
+        m_MainForm.labChrView.Location = New System.Drawing.Point(cellLeft, headerTop)
 
-        sListY0 = m_MainForm.labChrView.Location.X + m_MainForm.labChrView.Width + gpWidth
+        cellLeft = m_MainForm.labChrView.Location.X + m_MainForm.labChrView.Width + gpWidth
         m_MainForm.cobSelAscii.Size = New System.Drawing.Size(width * 3, height)
-        m_MainForm.cobSelAscii.Location = New System.Drawing.Point(sListY0, sListY1)
-        ' Cells here are a nineteenth of the tab height narrower than... rather, one eighteenth of
-        ' the tab width, while iniSendByAscii uses one nineteenth, so the first layout is replaced
-        ' by this one.
+        m_MainForm.cobSelAscii.Location = New System.Drawing.Point(cellLeft, headerTop)
+        ' Cells here are one eighteenth of the tab width, while iniSendByAscii uses one nineteenth,
+        ' so the first layout is replaced by this one.
         width = m_MainForm.MainFunctionTabPage.Width / 18
         height = m_MainForm.MainFunctionTabPage.Height / 20
 
-        sListY0 = 10
-        sListY1 = m_MainForm.cobSelAscii.Location.Y + m_MainForm.cobSelAscii.Height
-        backLen = sListY1 + height
+        cellLeft = 10
+        headerTop = m_MainForm.cobSelAscii.Location.Y + m_MainForm.cobSelAscii.Height
+        cellTop = headerTop + height
 
-        For sListX1 = 0 To 15
+        For row = 0 To 15
 
-            labAsciiY(sListX1).Font = fontttt
-            labAsciiY(sListX1).Width = width
-            labAsciiY(sListX1).Height = height
-            labAsciiY(sListX1).Top = backLen
-            backLen = backLen + height
-            labAsciiY(sListX1).Left = sListY0
-        Next sListX1
+            labAsciiY(row).Font = sFont
+            labAsciiY(row).Width = width
+            labAsciiY(row).Height = height
+            labAsciiY(row).Top = cellTop
+            cellTop = cellTop + height
+            labAsciiY(row).Left = cellLeft
+        Next row
 
-        ' color is the code index here. Placement follows the same column-major rule as
-        ' iniSendByAscii: a new column every 16 codes, with the top reset to the header row.
-        For color = 0 To 255
-            sListX1 = color Mod 16
-            If (sListX1 = 0 Or sListX1 = 16) Then
-                sListX1 = color / 16
-                sListY0 = sListY0 + width
-                backLen = sListY1
-                labAsciiX(sListX1).Font = fontttt
-                labAsciiX(sListX1).Width = width
-                labAsciiX(sListX1).Height = height
-                labAsciiX(sListX1).Top = backLen
-                labAsciiX(sListX1).Left = sListY0
+        ' Placement follows the same column-major rule as iniSendByAscii: a new column every 16
+        ' codes, with the top reset to the header row.
+        For code = 0 To 255
+            row = code Mod 16
+            If (row = 0 Or row = 16) Then
+                column = code / 16
+                cellLeft = cellLeft + width
+                cellTop = headerTop
+                labAsciiX(column).Font = sFont
+                labAsciiX(column).Width = width
+                labAsciiX(column).Height = height
+                labAsciiX(column).Top = cellTop
+                labAsciiX(column).Left = cellLeft
             End If
 
-            btnAscii(color).Font = fontttt
-            btnAscii(color).Width = width
-            btnAscii(color).Height = height
-            backLen = backLen + height
-            btnAscii(color).Top = backLen
-            btnAscii(color).Left = sListY0
-        Next color
+            btnAscii(code).Font = sFont
+            btnAscii(code).Width = width
+            btnAscii(code).Height = height
+            cellTop = cellTop + height
+            btnAscii(code).Top = cellTop
+            btnAscii(code).Left = cellLeft
+        Next code
 
     End Sub
 End Class
