@@ -643,7 +643,7 @@ Public Class DSPModel
         Dim sdataRtn As COMMANDDATA
         Dim RtnData(0 To 0) As Byte
         Dim reply As Integer
-        Dim HandleyName As String = "Set BaudRate AND Parity "
+        Dim HandleName As String = "Set BaudRate AND Parity "
         cmd(0) = EOT
 
         cmd(1) = SOH
@@ -671,9 +671,9 @@ Public Class DSPModel
         If RtnData(0) = ACK And reply = DSPClass.DSPERR.ERR_SUCCESS Then
             m_MainForm.cobBaudRateSetting.Text = sBaudRate
             m_MainForm.cobTransportSetting.Text = sParity
-            SetTxtStatus(HandleyName, "SUCCESS")
+            SetTxtStatus(HandleName, "SUCCESS")
         Else
-            SetTxtStatus(HandleyName, "FAILURE")
+            SetTxtStatus(HandleName, "FAILURE")
         End If
 
     End Sub
@@ -683,7 +683,7 @@ Public Class DSPModel
         Dim sdataRtn As COMMANDDATA
         Dim RtnData(0 To 0) As Byte
         Dim reply As Integer
-        Dim HandleyName As String = "Set InterNation Code Table "
+        Dim HandleName As String = "Set InterNation Code Table "
 
         cmd(0) = EOT
 
@@ -703,9 +703,9 @@ Public Class DSPModel
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
         If reply = DSPClass.DSPERR.ERR_SUCCESS Then
-            SetTxtStatus(HandleyName, "SUCCESS")
+            SetTxtStatus(HandleName, "SUCCESS")
         Else
-            SetTxtStatus(HandleyName, "FAILURE")
+            SetTxtStatus(HandleName, "FAILURE")
         End If
 
     End Sub
@@ -714,7 +714,7 @@ Public Class DSPModel
         Dim cmd(0 To 4) As Byte
         Dim RtnData(0 To 0) As Byte
         Dim reply As Integer
-        Dim HandleyName As String = "Save Msg To Layer "
+        Dim HandleName As String = "Save Msg To Layer "
 
         cmd(0) = EOT
 
@@ -731,9 +731,9 @@ Public Class DSPModel
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
         If reply = DSPClass.DSPERR.ERR_SUCCESS Then
-            SetTxtStatus(HandleyName, "SUCCESS")
+            SetTxtStatus(HandleName, "SUCCESS")
         Else
-            SetTxtStatus(HandleyName, "FAILURE")
+            SetTxtStatus(HandleName, "FAILURE")
         End If
 
     End Sub
@@ -742,7 +742,7 @@ Public Class DSPModel
         Dim cmd(0 To 4) As Byte
         Dim RtnData(0 To 0) As Byte
         Dim reply As Integer
-        Dim HandleyName As String = "Set Cursor Position "
+        Dim HandleName As String = "Set Cursor Position "
 
         cmd(0) = EOT
 
@@ -759,9 +759,9 @@ Public Class DSPModel
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
         If reply = DSPClass.DSPERR.ERR_SUCCESS Then
-            SetTxtStatus(HandleyName, "SUCCESS")
+            SetTxtStatus(HandleName, "SUCCESS")
         Else
-            SetTxtStatus(HandleyName, "FAILURE")
+            SetTxtStatus(HandleName, "FAILURE")
         End If
 
     End Sub
@@ -771,7 +771,7 @@ Public Class DSPModel
         Dim cmd(0 To 5) As Byte
         Dim RtnData(0 To 0) As Byte
         Dim reply As Integer
-        Dim HandleyName As String = "Clear Specific Display Area "
+        Dim HandleName As String = "Clear Specific Display Area "
 
         cmd(0) = EOT
 
@@ -786,9 +786,9 @@ Public Class DSPModel
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
         If reply = DSPClass.DSPERR.ERR_SUCCESS Then
-            SetTxtStatus(HandleyName, "SUCCESS")
+            SetTxtStatus(HandleName, "SUCCESS")
         Else
-            SetTxtStatus(HandleyName, "FAILURE")
+            SetTxtStatus(HandleName, "FAILURE")
         End If
 
     End Sub
@@ -798,7 +798,7 @@ Public Class DSPModel
         Dim cmd(0 To 5) As Byte
         Dim RtnData(0 To 0) As Byte
         Dim reply As Integer
-        Dim HandleyName As String = "DEMO Save Msg "
+        Dim HandleName As String = "DEMO Save Msg "
         Dim sdataRtn As COMMANDDATA
 
         cmd(0) = EOT
@@ -823,9 +823,9 @@ Public Class DSPModel
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
         If reply = DSPClass.DSPERR.ERR_SUCCESS Then
-            SetTxtStatus(HandleyName, "SUCCESS")
+            SetTxtStatus(HandleName, "SUCCESS")
         Else
-            SetTxtStatus(HandleyName, "FAILURE")
+            SetTxtStatus(HandleName, "FAILURE")
         End If
 
     End Sub
@@ -834,7 +834,7 @@ Public Class DSPModel
     Public Overridable Sub SendMsg_A(ByVal txtMsg As TextBox)
         Dim reply As Integer
         Dim sMsg As String = ""
-        Dim HandleyName As String = "Send Msg "
+        Dim HandleName As String = "Send Msg "
         sMsg = txtMsg.Text
 
 
@@ -846,9 +846,9 @@ Public Class DSPModel
             ' tabs showing the same message.
             m_MainForm.txtBRANOVIKMsg.Text = sMsg
             m_MainForm.txtEPSONMsg.Text = sMsg
-            SetTxtStatus(HandleyName, "SUCCESS")
+            SetTxtStatus(HandleName, "SUCCESS")
         Else
-            SetTxtStatus(HandleyName, "FAILURE")
+            SetTxtStatus(HandleName, "FAILURE")
         End If
 
 
@@ -913,7 +913,7 @@ Public Class DSPModel
         Dim sdataRtn As COMMANDDATA
         Dim RtnData(0 To 0) As Byte
         Dim reply As Integer
-        Dim HandleyName As String = "Set Msg Mode Reboot "
+        Dim HandleName As String = "Set Msg Mode Reboot "
 
         cmd(0) = EOT
         cmd(1) = SOH
@@ -928,9 +928,9 @@ Public Class DSPModel
         reply = m_SP.TransferCommandAndReply(cmd, RtnData, 0, 50, ACK)
 
         If reply = DSPClass.DSPERR.ERR_SUCCESS Then
-            SetTxtStatus(HandleyName, "SUCCESS")
+            SetTxtStatus(HandleName, "SUCCESS")
         Else
-            SetTxtStatus(HandleyName, "FAILURE")
+            SetTxtStatus(HandleName, "FAILURE")
         End If
     End Sub
 

@@ -319,37 +319,37 @@ Public Class UpdateFirmware
         Dim command(2) As Byte
         Dim commandData(), Reply(), crcData() As Byte
         Dim source As String = m_frmDownLoadFirmware.txtFilePath.Text
-        Dim count As Long = FileLen(source)
+        Dim fileSize As Long = FileLen(source)
         ' The block count rounds up. A 1000-byte file gives 7 full blocks plus one of 104 bytes,
-        ' so count2 is 8. An empty file sends no block and goes straight to EndSendData.
-        Dim count2 As Long = count \ 128
-        Dim count3 As Long
+        ' so blockCount is 8. An empty file sends no block and goes straight to EndSendData.
+        Dim blockCount As Long = fileSize \ 128
+        Dim blockNumber As Long
         Dim DataLen As Integer
         Dim fs As New FileStream(source, FileMode.Open, FileAccess.Read)
         Dim br As New BinaryReader(fs)
         Dim Buf(127) As Byte
         Dim result As Integer
-        Dim mod_ As Long = count Mod 128
+        Dim remainder As Long = fileSize Mod 128
         Dim stopFlag As Boolean = False
 
         crcData = New Byte(0) {}
         Reply = New Byte(0) {}
         commandData = New Byte(0) {}
         'check file size is integral multiple of 128
-        If mod_ <> 0 Then
-            count2 += 1
+        If remainder <> 0 Then
+            blockCount += 1
         End If
 
         'open port. keep open until update done.
         m_sp.KeepPortOpen()
 
-        For count3 = 1 To count2
+        For blockNumber = 1 To blockCount
             br.Read(Buf, 0, Buf.Length)
             CalMethod(Buf, crcData)
             command(0) = DSPModel.SOH
             ' Block numbers start at 1 and wrap from 255 to 0. The next byte is the complement, so
             ' block 3 starts 01 03 FC.
-            command(1) = count3 Mod 256 'command(0) to command(2) total length is 3bytes.
+            command(1) = blockNumber Mod 256 'command(0) to command(2) total length is 3bytes.
             command(2) = 255 - command(1)
             '( length of command + Buf + crcData - 1 ) for index
             '( command(0 to 2) + Buf(0 to 127) + crcData )
@@ -379,7 +379,7 @@ Public Class UpdateFirmware
 
             ' Floating division converted to Integer with rounding: block 1 of 8 gives 12.5,
             ' stored as 12. The last block gives 100.
-            setProcessValue(count3 / count2 * 100)
+            setProcessValue(blockNumber / blockCount * 100)
 			' Refilling with 0x1A leaves 0x1A in the unread tail of a short later read, so the
 			' 104-byte block above carries 24 such bytes.
 			For index As Integer = 0 To Buf.Length - 1

@@ -167,7 +167,7 @@ Public Class RS232
         'Initialization
         Dim lRcvLen As Long = 0, lPtrLen As Long = 0, PortToRead As Long = 0
         ' offset_old tells whether this call added any bytes.
-        Dim ctmp As Integer = 0, offset_old As Integer = offset
+        Dim readStart As Integer = 0, offset_old As Integer = offset
 
         Dim bEndCharFound As Boolean = False
         Dim iReceiveStat As Integer = 0
@@ -199,12 +199,12 @@ Public Class RS232
                         ' waiting needs index 17.
                         ReDim Preserve bReceive(lPtrLen)
                     End If
-                    ctmp = offset
+                    readStart = offset
                     'read port data
                     offset = offset + Me.m_rs232.Read(bReceive, offset, PortToRead)
                     If EndChar <> 0 Then
                         ' Searches only the bytes read in this pass.
-                        If Findkey(bReceive, EndChar, ctmp, offset - 1) Then
+                        If Findkey(bReceive, EndChar, readStart, offset - 1) Then
                             bEndCharFound = True
                             MaxRead = 0
                         Else
