@@ -9,20 +9,20 @@ Public Class AdvTabTests
     End Sub
 
     <Fact>
-    Public Sub J16_DisplayMode()
+    Public Sub DisplayMode()
         Ui(Sub() f.cobSelDisplayMode.Text = "vertical-scroll")
         Assert.Equal("1F 02", Sent(Sub() f.btnSetDisplayMode.PerformClick()))
         Assert.Equal("Set Operation Display Mode (B) SUCCESS", Status())
     End Sub
 
     <Fact>
-    Public Sub J17_InternationalCharacterSet()
+    Public Sub InternationalCharacterSet()
         Ui(Sub() f.cobSelNationCharSet.Text = "Greek")
         Assert.Equal("1B 52 0E", Sent(Sub() f.btnSetNationCharSet.PerformClick()))
     End Sub
 
     <Fact>
-    Public Sub J18_CodePageAndBlink()
+    Public Sub CodePageAndBlink()
         Ui(Sub()
                f.nudExpand.Value = 5
                f.nudBlink.Value = 200
@@ -33,7 +33,7 @@ Public Class AdvTabTests
     End Sub
 
     <Fact>
-    Public Sub J19_OperationButtonsAndTheCaptionsThatFlip()
+    Public Sub OperationButtonsAndTheCaptionsThatFlip()
         Assert.Equal("1B 40", Sent(Sub() f.btnIni.PerformClick()))
         Assert.Equal("0C", Sent(Sub() f.btnClearScreen.PerformClick()))
         Assert.Equal("18", Sent(Sub() f.btnClearCursorLine.PerformClick()))
@@ -49,7 +49,7 @@ Public Class AdvTabTests
     End Sub
 
     <Fact>
-    Public Sub J20_CursorButtons()
+    Public Sub CursorButtons()
         Dim expected As New Dictionary(Of Button, String) From {
             {f.btnSetCursorHome, "0B"}, {f.btnSetCursorScreenLeft, "0D"}, {f.btnSetCursorScreenRight, "1F 0D"},
             {f.btnSetCursorScreenButton, "1F 42"}, {f.btnSetCursorMoveUp, "1F 0A"}, {f.btnSetCursorMoveDown, "0A"},
@@ -65,7 +65,7 @@ Public Class AdvTabTests
     End Sub
 
     <Fact>
-    Public Sub J21_SendMessageAsTextOrAsHexPairs()
+    Public Sub SendMessageAsTextOrAsHexPairs()
         Ui(Sub()
                f.cbASCII.Checked = False
                f.txtEPSONMsg.Text = "WORLD"
@@ -81,7 +81,7 @@ Public Class AdvTabTests
     End Sub
 
     <Fact>
-    Public Sub J21_HexPairsNameAnIllegalPairAndTakeAnOddLastDigit()
+    Public Sub HexPairsNameAnIllegalPairAndTakeAnOddLastDigit()
         Ui(Sub()
                f.cbASCII.Checked = True
                f.txtEPSONMsg.Text = "41ZZ4"
@@ -93,14 +93,14 @@ Public Class AdvTabTests
     End Sub
 
     <Fact>
-    Public Sub J22_PeripheralDeviceIsSentWhenTheSelectionChanges()
+    Public Sub PeripheralDeviceIsSentWhenTheSelectionChanges()
         Dim nextIndex As Integer = (Ui(Function() f.cobPeripheralDevice.SelectedIndex) + 1) Mod 3
         Assert.Equal("1B 3D 0" & (nextIndex + 1), Sent(Sub() f.cobPeripheralDevice.SelectedIndex = nextIndex))
         Assert.Equal("Set EPSON PeriPheral Device (B) SUCCESS", Status())
     End Sub
 
     <Fact>
-    Public Sub J23_SwitchToGroupA()
+    Public Sub SwitchToGroupA()
         Assert.Equal("1B 5A 30", Sent(Sub() f.btnSwitchGroupA.PerformClick()))
         Assert.Equal("Switch Group A (B) SUCCESS", Status())
     End Sub

@@ -20,7 +20,7 @@ Public Class AsciiTabTests
     End Function
 
     <Fact>
-    Public Sub J24_CharacterViewRelabelsTheGridAndItsHeaders()
+    Public Sub CharacterViewRelabelsTheGridAndItsHeaders()
         Assert.Equal(" 65", GridButton(65).Text)
         Assert.EndsWith("15,0,16,32,48,64,80,96,112,128,144,160,176,192,208,224,240", Headers())
         Ui(Sub() f.cobSelAscii.Text = "Hexadecimal")
@@ -33,7 +33,7 @@ Public Class AsciiTabTests
     End Sub
 
     <Fact>
-    Public Sub J25_AGridButtonSendsItsCode()
+    Public Sub AGridButtonSendsItsCode()
         Dim button As Button = GridButton(65)
         Assert.Equal("41", Sent(Sub() button.PerformClick()))
         Assert.Equal("Send By ASCII: 65 SUCCESS", Status())

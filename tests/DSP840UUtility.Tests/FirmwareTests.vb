@@ -1,5 +1,5 @@
 ''' <summary>
-''' Firmware Update (J4): the prompt, the password, the firmware window and the XModem transfer to
+''' Firmware Update: the prompt, the password, the firmware window and the XModem transfer to
 ''' the display stand-in's loader, and the steps that refuse or fail.
 ''' </summary>
 Public Class FirmwareTests
@@ -65,7 +65,7 @@ Public Class FirmwareTests
     End Sub
 
     <Fact>
-    Public Sub J4_UpdateByChecksumAndByCrc()
+    Public Sub UpdateByChecksumAndByCrc()
         Ui(Sub() f.cobTransportSetting.Text = "E,7,1")
         Dim window As frmFirmwareUpdate = OpenFirmwareForm()
         Assert.Equal("N,8,1", Ui(Function() f.cobTransportSetting.Text))
@@ -90,7 +90,7 @@ Public Class FirmwareTests
     End Sub
 
     <Fact>
-    Public Sub J4_WrongPasswordIsRefusedAndCancelCloses()
+    Public Sub WrongPasswordIsRefusedAndCancelCloses()
         Dim password As frmPassword = OpenPasswordForm()
         password.BeginInvoke(New MethodInvoker(Sub()
                                                    password.txtPassword.Text = "GIGA"
@@ -104,7 +104,7 @@ Public Class FirmwareTests
     End Sub
 
     <Fact>
-    Public Sub J4_MissingFileIsRefused()
+    Public Sub MissingFileIsRefused()
         Dim window As frmFirmwareUpdate = OpenFirmwareForm()
         Assert.Equal("/tmp/no-such-firmware.BIN not exist!", Send(window, "/tmp/no-such-firmware.BIN"))
         window.Invoke(Sub() window.btnClose.PerformClick())
@@ -124,13 +124,13 @@ Public Class FirmwareTests
     End Function
 
     <Fact>
-    Public Sub J4_NoAnswerToTheLoadCommandStopsTheUpdate()
+    Public Sub NoAnswerToTheLoadCommandStopsTheUpdate()
         ' The echoing line answers the load command and 'x' with themselves, never with '>'.
         Assert.Equal("FirmWareCode, Unknown Reply!! Load", SendOn(EchoPort))
     End Sub
 
     <Fact>
-    Public Sub J4_NoPromptAfterTheLastBlockFailsTheUpdate()
+    Public Sub NoPromptAfterTheLastBlockFailsTheUpdate()
         ' LostPort's stand-in cannot store the image in a folder and leaves the line at the second 04.
         Assert.Equal("Firmware Update FAILED!! [ Message: ERR_RECEIVE_FAIL ]", SendOn(LostPort))
     End Sub

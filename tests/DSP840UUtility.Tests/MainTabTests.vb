@@ -9,14 +9,14 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
-    Public Sub J5_FirmwareVersionShowsTheDisplaysAnswer()
+    Public Sub FirmwareVersionShowsTheDisplaysAnswer()
         Assert.Equal("04 01 56 17", Sent(Sub() f.btnSetFirmwareVersion.PerformClick()))
         Assert.Equal("STAND-IN DISPLAY V1.0", Ui(Function() f.txtFirmwareVersion.Text))
         Assert.Equal("Get FirmwareVersion SUCCESS", Status())
     End Sub
 
     <Fact>
-    Public Sub J6_BaudRateAndParityReachTheSettingTabAfterTheAck()
+    Public Sub BaudRateAndParityReachTheSettingTabAfterTheAck()
         Ui(Sub()
                f.cobSelBaudRAte.Text = "9600"
                f.cobSelTransport.Text = "E,7,1"
@@ -31,7 +31,7 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
-    Public Sub J6_WithoutAnAckTheSettingTabKeepsItsValues()
+    Public Sub WithoutAnAckTheSettingTabKeepsItsValues()
         Ui(Sub()
                f.cobComportSetting.Text = EchoPort
                f.cobSelBaudRAte.Text = "4800"
@@ -43,28 +43,28 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
-    Public Sub J7_InternationalCode()
+    Public Sub InternationalCode()
         Ui(Sub() f.cobSelNationCode.Text = "E- Greek")
         Assert.Equal("04 01 49 3E 17", Sent(Sub() f.btnSetNationCode.PerformClick()))
         Assert.Equal("Set InterNation Code Table SUCCESS", Status())
     End Sub
 
     <Fact>
-    Public Sub J8_SaveViewMessageToLayer()
+    Public Sub SaveViewMessageToLayer()
         Ui(Sub() f.nudSaveViewMsgToLayer.Value = 2)
         Assert.Equal("04 01 53 32 17", Sent(Sub() f.btnSetMsgToLayer.PerformClick()))
         Assert.Equal("Save Msg To Layer SUCCESS", Status())
     End Sub
 
     <Fact>
-    Public Sub J9_CursorPosition()
+    Public Sub CursorPosition()
         Ui(Sub() f.nudCursorPostion.Value = 10)
         Assert.Equal("04 01 50 3A 17", Sent(Sub() f.btnSetCursorPostion.PerformClick()))
         Assert.Equal("Set Cursor Position SUCCESS", Status())
     End Sub
 
     <Fact>
-    Public Sub J10_ClearDisplayRange()
+    Public Sub ClearDisplayRange()
         Ui(Sub()
                f.nudDisplayRangeForm.Value = 3
                f.nudDisplayRangeTo.Value = 12
@@ -74,7 +74,7 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
-    Public Sub J11_DisplaySavedDemoLayerAndMode()
+    Public Sub DisplaySavedDemoLayerAndMode()
         Ui(Sub()
                f.cobDisplayLayerMsg.Text = "Layer 2 + 3"
                f.cobDisplayMode.Text = "Mode 3 (Blinking)"
@@ -84,21 +84,21 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
-    Public Sub J12_SavedMessageAfterReboot()
+    Public Sub SavedMessageAfterReboot()
         Ui(Sub() f.cobRebootShowMsg.Text = "Running")
         Assert.Equal("04 01 4F 31 17", Sent(Sub() f.btnSetRebootShowMsg.PerformClick()))
         Assert.Equal("Set Msg Mode Reboot SUCCESS", Status())
     End Sub
 
     <Fact>
-    Public Sub J13_PeripheralDevicePrinter()
+    Public Sub PeripheralDevicePrinter()
         Ui(Sub() f.cobPerpheralDevice.Text = "Printer Off")
         Assert.Equal("1B 53", Sent(Sub() f.btnSetPerpheralDevice.PerformClick()))
         Assert.Equal("Set BRANOVIK PeriPheral Device SUCCESS", Status())
     End Sub
 
     <Fact>
-    Public Sub J14_SendThenGetMessage()
+    Public Sub SendThenGetMessage()
         Ui(Sub() f.txtBRANOVIKMsg.Text = "HELLO")
         Assert.Equal("48 45 4C 4C 4F", Sent(Sub() f.btnSendMsg.PerformClick()))
         Assert.Equal("HELLO", Ui(Function() f.txtEPSONMsg.Text))
@@ -109,7 +109,7 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
-    Public Sub J14_GetMessageRefusesAnAnswerThatIsNotAFrame()
+    Public Sub GetMessageRefusesAnAnswerThatIsNotAFrame()
         ' The echoing line answers with the command itself, which starts with 04, not 01.
         Ui(Sub()
                f.cobComportSetting.Text = EchoPort
@@ -122,7 +122,7 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
-    Public Sub J15_SwitchToGroupB()
+    Public Sub SwitchToGroupB()
         Assert.Equal("1B 5A 31", Sent(Sub() f.btnSwitchtoGroupB.PerformClick()))
         Assert.Equal("Switch Group B SUCCESS", Status())
     End Sub

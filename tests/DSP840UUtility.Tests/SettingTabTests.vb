@@ -4,7 +4,7 @@ Public Class SettingTabTests
     End Sub
 
     <Fact>
-    Public Sub J1_CombosSetThePortThatEverySendUses()
+    Public Sub CombosSetThePortThatEverySendUses()
         Dim f As frmMain = MainForm()
         Ui(Sub() f.btnRefresh.PerformClick())
         Assert.Contains(EchoPort, Ui(Function() f.cobComportSetting.Items.Cast(Of String)().ToArray()))
@@ -22,7 +22,7 @@ Public Class SettingTabTests
     End Sub
 
     <Fact>
-    Public Sub J2_ClosingSavesTheSettingsThatTheNextStartShows()
+    Public Sub ClosingSavesTheSettingsThatTheNextStartShows()
         Dim f As frmMain = MainForm()
         Ui(Sub()
                f.cobComportSetting.Text = EchoPort
@@ -38,7 +38,7 @@ Public Class SettingTabTests
     End Sub
 
     <Fact>
-    Public Sub J3_FullyLightTheTube()
+    Public Sub FullyLightTheTube()
         Dim f As frmMain = MainForm()
         Assert.Equal(String.Join(" ", Enumerable.Repeat("DB", 40)), Sent(Sub() f.btnFullLightTube.PerformClick()))
         Assert.Equal("Full Light the Tube SUCCESS", Status())

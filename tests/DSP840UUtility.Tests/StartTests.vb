@@ -1,6 +1,6 @@
 Public Class StartTests
     <Fact>
-    Public Sub J0_StartShowsTheModelTitleTabsAndScreenLayout()
+    Public Sub StartShowsTheModelTitleTabsAndScreenLayout()
         Dim form As frmMain = MainForm()
         Assert.Equal("DSP840 Utility V2.1R0", Ui(Function() form.Text))
         Assert.Equal({"Setting", "Main(BRANOVIK)", "Adv.(EPSON)", "Send by ASCII"}, Ui(Function() form.MainFunctionTabPage.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text).ToArray()))
