@@ -3,10 +3,6 @@ Option Explicit On
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    '*A Display device class
-
-    '*Variable to identify the device
-
     ''' <summary>
     ''' Builds the device class for g_dsp, passing the form and a title string, then initialises it.
     ''' </summary>

@@ -143,11 +143,13 @@ Partial Public Class frmMain
     ''' changes them, so any code that reads them before setting them sees these values.
     ''' </summary>
     Private bRunFun As Boolean = False
+    '*A Display device class
     ''' <summary>
     ''' Display has no initializer, and the constructor does not assign it. It stays Nothing until
     ''' some other member sets it, so code that calls into it must run after that point.
     ''' </summary>
     Private Display As DSPModel
+    '*Variable to identify the device
     Private g_dsp As Integer = 0
 
     ''' <summary>
