@@ -232,7 +232,6 @@ Public Class UpdateFirmware
 		Dim FirmWareLoad() As Byte = {DSPModel.ESC, &H4C, &H6F, &H61, &H64}
 		Dim FirmWareErase() As Byte = {&H58, &H41, &HD}
 		Dim FirmWareCode(3) As Byte
-		Dim ProtocolCmd(3) As Byte
 		Dim ErrMsg As String = ""
 		Dim Reply(0) As Byte
 		Dim result As Integer
@@ -330,7 +329,6 @@ Public Class UpdateFirmware
         Dim Buf(127) As Byte
         Dim result As Integer
         Dim remainder As Long = fileSize Mod 128
-        Dim stopFlag As Boolean = False
 
         crcData = New Byte(0) {}
         Reply = New Byte(0) {}
